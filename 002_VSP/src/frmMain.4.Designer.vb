@@ -1,0 +1,57 @@
+Partial Class frmMain
+	Inherits System.Windows.Forms.Form
+
+    Friend WithEvents chkNoAct2 As System.Windows.Forms.CheckBox
+    Friend WithEvents txtProxyPwd As System.Windows.Forms.TextBox
+    Friend WithEvents txtReqPwd As System.Windows.Forms.TextBox
+    Friend WithEvents txtProxyAddr As System.Windows.Forms.TextBox
+    Friend WithEvents chkReqPwd As System.Windows.Forms.CheckBox
+	Friend WithEvents cboProxyType As System.Windows.Forms.ComboBox
+    Friend WithEvents chkProxyRedirect As System.Windows.Forms.CheckBox
+    Friend WithEvents txtProxyUser As System.Windows.Forms.TextBox
+    Friend WithEvents txtProxyPort As System.Windows.Forms.TextBox
+    Friend WithEvents chkEnProxyAu As System.Windows.Forms.CheckBox
+    Friend WithEvents chkEnEnc As System.Windows.Forms.CheckBox
+    Friend WithEvents chkProxy As System.Windows.Forms.CheckBox
+	Friend WithEvents cboCd0 As System.Windows.Forms.ComboBox
+	Friend WithEvents cboDsr0 As System.Windows.Forms.ComboBox
+	Friend WithEvents cboCts0 As System.Windows.Forms.ComboBox
+	Friend WithEvents cboCd1 As System.Windows.Forms.ComboBox
+	Friend WithEvents cboDsr1 As System.Windows.Forms.ComboBox
+	Friend WithEvents cboCts1 As System.Windows.Forms.ComboBox
+    Friend WithEvents cboCts2 As System.Windows.Forms.ComboBox
+    Friend WithEvents cboCd2 As System.Windows.Forms.ComboBox
+    Friend WithEvents cboDsr2 As System.Windows.Forms.ComboBox
+    Friend WithEvents chkReqPwd2 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkProxyRedirect2 As System.Windows.Forms.CheckBox
+    Friend WithEvents txtProxyPwd2 As System.Windows.Forms.TextBox
+    Friend WithEvents txtProxyUser2 As System.Windows.Forms.TextBox
+    Friend WithEvents cboCd02 As System.Windows.Forms.ComboBox
+    Friend WithEvents cboCd12 As System.Windows.Forms.ComboBox
+    Friend WithEvents cboCd22 As System.Windows.Forms.ComboBox
+    Friend WithEvents cboCts02 As System.Windows.Forms.ComboBox
+    Friend WithEvents cboCts12 As System.Windows.Forms.ComboBox
+    Friend WithEvents chkEnProxyAu2 As System.Windows.Forms.CheckBox
+    Friend WithEvents txtProxyPort2 As System.Windows.Forms.TextBox
+    Friend WithEvents cboDsr22 As System.Windows.Forms.ComboBox
+    Friend WithEvents txtProxyAddr2 As System.Windows.Forms.TextBox
+    Friend WithEvents cboDsr12 As System.Windows.Forms.ComboBox
+    Friend WithEvents txtReqPwd2 As System.Windows.Forms.TextBox
+    Friend WithEvents chkEnEnc2 As System.Windows.Forms.CheckBox
+    Friend WithEvents cboProxyType2 As System.Windows.Forms.ComboBox
+    Friend WithEvents chkProxy2 As System.Windows.Forms.CheckBox
+    Friend WithEvents cboDsr02 As System.Windows.Forms.ComboBox
+    Friend WithEvents cboCts22 As System.Windows.Forms.ComboBox
+	Friend WithEvents ComboIp As System.Windows.Forms.ComboBox
+	Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+	Friend WithEvents rbUdp As System.Windows.Forms.RadioButton
+	Friend WithEvents txtLocalPort As System.Windows.Forms.TextBox
+	Friend WithEvents rbClient As System.Windows.Forms.RadioButton
+	Friend WithEvents chkLocalPort As System.Windows.Forms.CheckBox
+	Friend WithEvents txtRemoteIP As System.Windows.Forms.TextBox
+	Friend WithEvents rbServer As System.Windows.Forms.RadioButton
+	Friend WithEvents createIpRadioManual As System.Windows.Forms.RadioButton
+	Friend WithEvents createIpRadioAuto As System.Windows.Forms.RadioButton
+	Friend WithEvents editIpRadioManual As System.Windows.Forms.RadioButton
+	Friend WithEvents editIpRadioAuto As System.Windows.Forms.RadioButton
+End Class
