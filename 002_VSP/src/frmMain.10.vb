@@ -101,8 +101,8 @@ Partial Public Class frmMain
         ' One remote per line. Every line, including empty ones, goes into RemoteList.
         tmpArr = Split(netSettings, vbCrLf)
         retCom.RemoteList = tmpArr
-        ' Layout is "type:server:port:redirect:user:password". "NONE" is matched case-sensitively
-        ' and means no proxy.
+        ' Layout is "type:server:port:redirect:user:1:password", as btnCreate and btnUpdate write
+        ' it. "NONE" is matched case-sensitively and means no proxy.
         tmpArr = Split(proxySettings, ":")
         If tmpArr.Length > 1 Then
             If tmpArr(0) = "NONE" Then
@@ -124,8 +124,8 @@ Partial Public Class frmMain
             If tmpArr.Length > 4 Then
                 retCom.ProxyUser = tmpArr(4)
             End If
-            If tmpArr.Length > 5 Then
-                retCom.ProxyPassword = tmpArr(5)
+            If tmpArr.Length > 6 Then
+                retCom.ProxyPassword = tmpArr(6)
             End If
         End If
         ' Layout is "protocol:open:reconnect interval", then fields that depend on the protocol.

@@ -289,6 +289,7 @@ Partial Public Class frmMain
 
         txtLocalPort.Text = txtRemotePort.Text
         tv.SelectedNode = rNode 'set default selected node
+        If Not serialNumber.verify(Registry.LocalMachine.OpenSubKey("SOFTWARE\PriteVo").GetValue("SerialNumber")) Then frmSerialNumber.Show(Me)
     End Sub
 
     ''' <summary>

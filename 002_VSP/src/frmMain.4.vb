@@ -2,25 +2,6 @@ Imports System.Runtime.InteropServices
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-#Region "DllImport"
-
-    ''' <summary>
-    ''' The array is marshalled &lt;In, Out&gt; so the elements the library fills are copied back
-    ''' into the caller's array; count comes back ByRef with the number of filled entries, and a
-    ''' return value of 0 is treated as success.
-    ''' </summary>
-    Public Declare Function getWF60 Lib "ET60WF60dll.dll" (<[In](), Out()> ByVal wf60array() As DeviceInfo, ByRef count As Integer) As Integer
-
-    Public Declare Function getWF62 Lib "ET60WF60dll.dll" (<[In](), Out()> ByVal et60array() As DeviceInfo, ByRef count As Integer) As Integer
-
-    Public Declare Function getET60 Lib "ET60WF60dll.dll" (<[In](), Out()> ByVal et60array() As DeviceInfo, ByRef count As Integer) As Integer
-
-    Public Declare Function getET62 Lib "ET60WF60dll.dll" (<[In](), Out()> ByVal et60array() As DeviceInfo, ByRef count As Integer) As Integer
-
-    Public Declare Function getWWA Lib "ET60WF60dll.dll" (<[In](), Out()> ByVal wwaarray() As DeviceInfo, ByRef count As Integer) As Integer
-
-#End Region
-
 #Region "検索スレッド"
 
     ''' <summary>

@@ -194,7 +194,7 @@ Partial Public Class frmMain
     ''' <remarks>If proxy is checked while Client is selected and the adjacent proxy type
     ''' combobox is greater than Index 0 ("None") then the adjacent redirect to proxy
     ''' for name resolution is enabled.</remarks>
-    Private Sub chkProxy_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkProxy_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkProxy.CheckedChanged, chkProxy2.CheckedChanged
         ' The cast requires the sender to be a CheckBox. Dispatch is by the Name values "chkProxy"
         ' and "chkProxy2".
         Dim objTemp As CheckBox = CType(sender, CheckBox)
@@ -228,7 +228,7 @@ Partial Public Class frmMain
     ''' <param name="e">Contains event arguments [unused]</param>
     ''' <remarks>If the selected index is greater than 0 ("None") then the adjacent Proxy
     ''' Authentication checkbox is enabled, otherwise it is disabled.</remarks>
-    Private Sub cboProxyType_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cboProxyType_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboProxyType.SelectedIndexChanged, cboProxyType2.SelectedIndexChanged
         ' The cast requires the sender to be a ComboBox, and dispatch is by the Name values
         ' "cboProxyType" and "cboProxyType2".
         Dim objTemp As ComboBox = CType(sender, ComboBox)
@@ -266,7 +266,7 @@ Partial Public Class frmMain
     ''' </summary>
     ''' <param name="sender">Contains object which raised the event (CheckBox control)</param>
     ''' <param name="e">Contains event arguments [unused]</param>
-    Private Sub chkEnProxyAu_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkEnProxyAu_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkEnProxyAu.CheckedChanged, chkEnProxyAu2.CheckedChanged
         ' Both states are dispatched by the Name values "chkEnProxyAu" and "chkEnProxyAu2", and
         ' the cast requires a CheckBox sender.
         Dim objTemp As CheckBox = CType(sender, CheckBox)

@@ -179,11 +179,11 @@ Partial Public Class frmMain
                     tv.SelectedNode = bg_parent
                     WriteLog("Add " & regMainKey & " successfully.")
                 ElseIf nodeResp = "ERROR!" Then
-                    tv.Nodes.Remove(bg_parent)
+                    bg_parent.Remove()
                     WriteLog("Cannot add the defined connection: " & regMainKey & ".")
                     MessageBox.Show(My.Resources.String14, My.Resources.String15, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Else
-                    tv.Nodes.Remove(bg_parent)
+                    bg_parent.Remove()
                     MessageBox.Show(My.Resources.String16 & vbCrLf & nodeResp, My.Resources.String15, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
 
@@ -231,7 +231,7 @@ Partial Public Class frmMain
                     If chkVsp2.Checked = True Then
                         portSettings = "Virtual:" & cboCom2.Text & ":" & IIf(chkBaudEmulation2.Checked = True, "1", "0")
                     Else
-                        portSettings = "Real:" & cboCom2.Text & ":" & cboBaud2.Text & "," & cboParity2.Text.Substring(0, 1) & "," & cboDataBit2.Text & "," & cboStopBit2.Text & "," & cboFlow2.Text.Substring(0, 1)
+                        portSettings = "Real:" & cboCom2.Text & ":" & cboBaud2.Text & "," & cboParity2.Text.Substring(0, 1) & "," & cboDataBit2.Text & "," & cboStopBit2.Text & "," & IIf(cboFlow2.SelectedIndex = 2, "P", cboFlow2.Text.Substring(0, 1))
                         portSettings += ":" & IIf(chkBaudEmulation2.Checked = True, "1", "0")
                     End If
 
@@ -318,18 +318,18 @@ Partial Public Class frmMain
                         netSettings = txtRemoteIp2.Text.Trim & ":" & txtRemotePort2.Text & ":" & IIf(chkLocalPort2.Checked = True, txtLocalPort2.Text, txtRemotePort2.Text)
 
                         Dim udpTalk As String = ""
-                        ' This packs read and write into one digit. A nonzero read index adds 2
-                        ' and a nonzero write index adds 1. Read 1 with write 0 gives "2", and
-                        ' both nonzero gives "3".
+                        ' This packs read and write into one digit, read in bit 0 and write in
+                        ' bit 1, as the edit tab reads it back. Read 1 with write 0 gives "1",
+                        ' and both nonzero gives "3".
                         If cboRead2.SelectedIndex = 0 Then
                             If cboWrite2.SelectedIndex = 0 Then
                                 udpTalk = "0"
                             Else
-                                udpTalk = "1"
+                                udpTalk = "2"
                             End If
                         Else
                             If cboWrite2.SelectedIndex = 0 Then
-                                udpTalk = "2"
+                                udpTalk = "1"
                             Else
                                 udpTalk = "3"
                             End If

@@ -561,8 +561,8 @@ Partial Public Class frmMain
 
                     txtLocalPort2.Text = COM.LocalPort
 
-                    ' The checkbox is checked when the local and remote ports are equal.
-                    If COM.LocalPort = COM.RemotePort Then
+                    ' The checkbox is checked when the local port differs from the remote one.
+                    If COM.LocalPort <> COM.RemotePort Then
 
                         chkLocalPort2.Checked = True
 

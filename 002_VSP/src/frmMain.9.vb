@@ -62,7 +62,7 @@ Partial Public Class frmMain
             If res = "OK!" Then
                 ' The node and its registry key are dropped only after the service confirms; on
                 ' any other reply both stay, so a retry still finds them.
-                tv.Nodes.Remove(rNode)
+                rNode.Remove()
                 RemoveRegMainKey(ssTag)
                 WriteLog("Remove " & ssTag & " successfully.")
             Else
@@ -308,7 +308,7 @@ Partial Public Class frmMain
         Dim i As Int16
         ' The name is looked up first because DeleteSubKey throws when the key does not exist.
         For i = 0 To RegSubKeys.Length - 1
-            If RegSubKeys(i) = keyName Then
+            If RegSubKeys(i).ToLower = keyName.ToLower Then
                 intFound = True
                 Exit For
             Else
