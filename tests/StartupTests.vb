@@ -27,6 +27,16 @@ Public Class StartupTests
     End Sub
 
     <Fact>
+    Public Sub WindowOpensWithTheListsThatTheCodeSelectsFrom()
+        OnUi(Sub()
+                 Dim main As VSP.frmMain = Started()
+                 Assert.Equal({"9600", "8", "None", "No parity", "1", "All", "All", "None"}, {main.cboBaud.Text, main.cboDataBit.Text, main.cboFlow.Text, main.cboParity.Text, main.cboStopBit.Text, main.cboRead.Text, main.cboWrite.Text, main.cboProxyType.Text})
+                 Assert.Equal({6, 3, 0, 0, 0}, {main.cboBaud2.Items.IndexOf("9600"), main.cboDataBit2.Items.IndexOf("8"), main.cboFlow2.Items.IndexOf("None"), main.cboParity2.Items.IndexOf("No parity"), main.cboStopBit2.Items.IndexOf("1")})
+                 Assert.Equal({"msec", "4", "2", "2"}, {main.lblConUnit.Text, main.cboUdpCon2.Items.Count.ToString(), main.cboDsr0.Items.Count.ToString(), main.cboCd22.Items.Count.ToString()})
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub MissingServiceIsInstalledWhenTheUserAgrees()
         OnUi(Sub()
                  Install()
