@@ -76,9 +76,17 @@ Public Class ConnectionTests
                  Assert.Equal("Local COM4 [Virtual:0]", client.Nodes(0).Text)
                  Assert.Null(Stored("COM3 [Client]"))
                  Assert.Equal("Virtual:COM4:0", Stored("COM4 [Client]").GetValue("PortSettings"))
+                 main.tv.SelectedNode = main.tv.Nodes(0)
+                 main.tv.SelectedNode = client
+                 Assert.Equal({"127.0.0.14|5000|00:0A:3C:00:00:14|"}, Rows(main.lvIpList2))
                  StopService()
                  Raise(main, "btnCreate_Click", main.btnUpdate)
                  Assert.Equal({R.String19 & vbCrLf & "ERROR2!"}, Messages)
+                 StartService()
+                 Answer(DialogResult.Yes)
+                 Raise(main, "tbtnDeleteAll_Click", main.tbtnDeleteAll)
+                 Assert.Empty(main.tv.Nodes(0).Nodes)
+                 Assert.Null(Stored("COM4 [Client]"))
              End Sub)
     End Sub
 

@@ -10,8 +10,10 @@ Public Class DeviceTests
     Public Sub RescanListsTheDevicesOfTheTickedModelAndSelectsTheFirst()
         OnUi(Sub()
                  Dim main As VSP.frmMain = Started()
+                 main.Enabled = True
                  main.CheckBoxWF60.Checked = True
                  Raise(main, "ButtonRescan_Click", main.ButtonRescan)
+                 Assert.True(main.Enabled)
                  Assert.Equal({"127.0.0.12 (00:0A:3C:00:00:12)", "127.0.0.13 (00:0A:3C:00:00:13)"}, main.ComboIp.Items.Cast(Of String)())
                  Assert.Equal(0, main.ComboIp.SelectedIndex)
                  Assert.Equal("2000", main.txtRemotePort.Text)

@@ -331,6 +331,6 @@ Partial Public Class frmMain
 
 
     Public Sub closeWaitForm()
-        waitForm.Hide()
+        waitForm.Close()
     End Sub
 End Class

@@ -287,6 +287,7 @@ Partial Public Class frmMain
                         End If
 
                         netSettings = netSettings.Trim
+                        bgmacadrs = bgmacadrs.Trim
                         signLinesSplit = netSettings.Replace(vbCrLf, "|")
 
                         If rbRaw2.Checked = True Then
