@@ -39,6 +39,46 @@ Public Class ConnectionTests
     End Sub
 
     <Fact>
+    Public Sub CreateTakesTheTypedAddressOnceTheListIsEmptied()
+        OnUi(Sub()
+                 Dim main As VSP.frmMain = Started()
+                 AddTyped(main, "127.0.0.14", "5000")
+                 ChooseFile(IO.Path.GetTempFileName())
+                 Raise(main, "btnLoadList_Click", main.btnLoadList)
+                 Assert.True(OwnEnabled(main.btnCreate))
+                 main.chkNoAct.Checked = True
+                 main.numNoAct.Value = 20
+                 main.cboCom.SelectedItem = "COM3"
+                 Raise(main, "btnCreate_Click", main.btnCreate)
+                 Assert.Equal({"127.0.0.14:5000:1:0:7000:1000:20000"}, Stored("COM3 [Client]").GetValue("NetSettings"))
+                 Assert.Equal({"127.0.0.14:5000 - Disconnected"}, Texts(Node(main, "COM3 [Client]").Nodes(1).Nodes))
+                 Assert.True(main.tmrState.Enabled)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub StoredConnectionsWithoutTheirLastFieldsLoadAndFillTheEditTab()
+        OnUi(Sub()
+                 Install()
+                 Store("COM5 [Server]", "SERVER", ":6000:0:1:7000:1000:30000", "Virtual:COM5", "TELNET:1", "crypt.dll:auth.dll", "0:0:0")
+                 Store("COM6 [Client]", "CLIENT", {"127.0.0.14:5000:1:0:7000:1000:0"}, "Virtual:COM6", "RAW:1", "crypt.dll:auth.dll", "0:0:0")
+                 Store("COM7 [UDP]", "UDP", "127.0.0.16:8094", "Virtual:COM7", "RAW:100", "NONE", "0:0:0")
+                 StartService()
+                 Dim main As VSP.frmMain = Open()
+                 Assert.Equal({"Protocol: TELNET", "Maximum client connections: 0"}, Texts(Node(main, "COM5 [Server]").Nodes).Skip(3).Take(2))
+                 Assert.Equal({"Server address: 127.0.0.16:8094", "Listening port: Unknown"}, Texts(Node(main, "COM7 [UDP]").Nodes).Skip(1).Take(2))
+                 For Each name As String In {"COM5 [Server]", "COM6 [Client]"}
+                     main.tv.SelectedNode = Node(main, name)
+                     Assert.Equal({True, False, True, True}, {main.chkVsp2.Checked, main.chkBaudEmulation2.Checked, main.chkEnEnc2.Checked, main.chkReqPwd2.Checked})
+                     Assert.Equal({"", "COM" & name.Substring(3, 1)}, {main.txtReqPwd2.Text, main.cboCom2.Text})
+                 Next
+                 main.tv.SelectedNode = Node(main, "COM7 [UDP]")
+                 Assert.Equal({"COM7", "127.0.0.16", "8094", "100"}, {main.cboCom2.Text, main.txtRemoteIp2.Text, main.txtRemotePort2.Text, main.txtUdpCon2.Text})
+                 Assert.Equal({True, False}, {main.chkVsp2.Checked, main.chkBaudEmulation2.Checked})
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub SelectingAStoredConnectionFillsTheEditTab()
         OnUi(Sub()
                  Dim main As VSP.frmMain = Started(withSamples:=True)
@@ -135,6 +175,10 @@ Public Class ConnectionTests
                  Assert.Equal("Port status: Created", client.Nodes(0).Nodes(0).Text)
                  Assert.Equal("Sent: 0 Bytes", client.Nodes(5).Text)
                  Assert.Equal({"127.0.0.14:5000 - Disconnected", "127.0.0.15:5001 - Disconnected"}, Texts(client.Nodes(1).Nodes))
+                 StopService()
+                 IO.File.WriteAllText(PipePath, "")
+                 Raise(main, "tmrState_Tick", main.tmrState)
+                 Assert.Equal("Port status: Created", client.Nodes(0).Nodes(0).Text)
              End Sub)
     End Sub
 
@@ -187,10 +231,15 @@ Public Class ConnectionTests
                  main.chkNoAct.Checked = True
                  main.numNoAct.Value = 20
                  main.txtRecon.Text = "15"
+                 main.rbTelnet.Checked = True
                  Raise(main, "btnCreate_Click", main.btnCreate)
+                 Assert.StartsWith("TELNET:1:15:1:0:", Stored("COM3 [Client]").GetValue("ProtocolSetttings"))
+                 Answer(DialogResult.Yes)
                  main.tv.SelectedNode = Node(main, "COM3 [Client]")
+                 Assert.Equal({R.String10}, Messages)
+                 Messages.Clear()
                  Assert.Equal({"19200", "Odd", "7", "2", "Xon/Xoff", "SOCKS5", "127.0.0.1", "1080", "user", "secret", "15"}, {main.cboBaud2.Text, main.cboParity2.Text, main.cboDataBit2.Text, main.cboStopBit2.Text, main.cboFlow2.Text, main.cboProxyType2.Text, main.txtProxyAddr2.Text, main.txtProxyPort2.Text, main.txtProxyUser2.Text, main.txtProxyPwd2.Text, main.txtRecon2.Text})
-                 Assert.Equal({False, True, True, True, True}, {main.chkVsp2.Checked, main.chkProxy2.Checked, main.chkProxyRedirect2.Checked, main.chkKa2.Checked, main.chkNoAct2.Checked})
+                 Assert.Equal({False, True, True, True, True, True}, {main.chkVsp2.Checked, main.chkProxy2.Checked, main.chkProxyRedirect2.Checked, main.chkKa2.Checked, main.chkNoAct2.Checked, main.rbTelnet2.Checked})
                  Assert.Equal({9D, 2D, 20D}, {main.numKa2.Value, main.numRep2.Value, main.numNoAct2.Value})
 
                  main.tv.SelectedNode = Node(main, "COM5 [Server]")

@@ -14,7 +14,7 @@ Public Class DeviceTests
                  main.CheckBoxWF60.Checked = True
                  Raise(main, "ButtonRescan_Click", main.ButtonRescan)
                  Assert.True(main.Enabled)
-                 Assert.Equal({"127.0.0.12 (00:0A:3C:00:00:12)", "127.0.0.13 (00:0A:3C:00:00:13)"}, main.ComboIp.Items.Cast(Of String)())
+                 Assert.Equal({"127.0.0.12 (00:0A:3C:00:00:12)  -- WF60", "127.0.0.13 (00:0A:3C:00:00:13)  -- WF60"}, main.ComboIp.Items.Cast(Of String)())
                  Assert.Equal(0, main.ComboIp.SelectedIndex)
                  Assert.Equal("2000", main.txtRemotePort.Text)
                  Assert.True(OwnEnabled(main.btnAdd))
@@ -32,8 +32,8 @@ Public Class DeviceTests
                                  (main.CheckBoxET60, True, "127.0.0.14 (00:0A:3C:00:00:14)  -- ET60"),
                                  (main.CheckBoxET62, True, "127.0.0.15 (00:0A:3C:00:00:15)  -- ET62"),
                                  (main.CheckBoxWWA, True, "127.0.0.16 (00:0A:3C:00:00:16)  [Wireless]"),
-                                 (main.CheckBoxEditWF62, False, "127.0.0.11 (00:0A:3C:00:00:11)"),
-                                 (main.CheckBoxEditWF60, False, "127.0.0.12 (00:0A:3C:00:00:12)"),
+                                 (main.CheckBoxEditWF62, False, "127.0.0.11 (00:0A:3C:00:00:11)  -- WF62"),
+                                 (main.CheckBoxEditWF60, False, "127.0.0.12 (00:0A:3C:00:00:12)  -- WF60"),
                                  (main.CheckBoxEditET60, False, "127.0.0.14 (00:0A:3C:00:00:14)  -- ET60"),
                                  (main.CheckBoxEditET62, False, "127.0.0.15 (00:0A:3C:00:00:15)  -- ET62"),
                                  (main.CheckBoxEditWWA, False, "127.0.0.16 (00:0A:3C:00:00:16)  [Wireless]")}
@@ -90,7 +90,8 @@ Public Class DeviceTests
                  Dim main As VSP.frmMain = Started()
                  AddTyped(main, "127.0.0.14", "0")
                  AddTyped(main, "127.0.0.14", "65536")
-                 Assert.Equal({R.String6, R.String6}, Messages)
+                 AddTyped(main, "127.0.0.14", "99999999999")
+                 Assert.Equal({R.String6, R.String6, R.String6}, Messages)
                  Assert.Empty(main.lvIpList.Items)
              End Sub)
     End Sub

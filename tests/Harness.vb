@@ -78,7 +78,7 @@ Public Module Harness
     ''' <summary>
     ''' A stored connection, in the values that VSP keeps under its registry key.
     ''' </summary>
-    Public Sub Store(ByVal name As String, ByVal type As String, ByVal net As Object, ByVal port As String, ByVal protocol As String, ByVal security As String)
+    Public Sub Store(ByVal name As String, ByVal type As String, ByVal net As Object, ByVal port As String, ByVal protocol As String, ByVal security As String, Optional ByVal signLines As String = "0:0:0:1:1:1")
         Dim key As RegistryKey = Registry.LocalMachine.CreateSubKey("SOFTWARE\ELTIMA Software\SEC\Config\" & name)
         key.SetValue("ConnectionType", type)
         key.SetValue("NetSettings", net)
@@ -86,7 +86,7 @@ Public Module Harness
         key.SetValue("ProtocolSetttings", protocol)
         key.SetValue("ProxySettings", "NONE::0:0::1:")
         key.SetValue("SecuritySettings", security)
-        key.SetValue("SignLines", "0:0:0:1:1:1")
+        key.SetValue("SignLines", signLines)
         key.Close()
     End Sub
 

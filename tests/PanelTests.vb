@@ -66,11 +66,14 @@ Public Class PanelTests
                  Assert.False(OwnEnabled(main.btnAdd))
                  main.txtRemoteIP.Text = "127.0.0.14"
                  Assert.True(OwnEnabled(main.btnAdd))
+                 main.tabCreate.SelectedIndex = 0
+                 main.rbClient.Checked = True
+                 Assert.True(main.btnAdd.Visible)
              End Sub)
     End Sub
 
     <Fact>
-    Public Sub TelnetForSeveralClientAddressesNeedsConfirming()
+    Public Sub TelnetShowsItsPanelAfterConfirmingForSeveralClientAddresses()
         OnUi(Sub()
                  Dim main As VSP.frmMain = Started()
                  AddTyped(main, "127.0.0.14", "5000")
@@ -83,6 +86,13 @@ Public Class PanelTests
                  main.rbTelnet.Checked = True
                  Assert.Equal({R.String10, R.String10}, Messages)
                  Assert.Equal({False, True}, {main.pnRaw.Visible, main.pnTelnet.Visible})
+                 main.tabMain.SelectedIndex = 1
+                 main.tabEdit.SelectedIndex = 1
+                 main.rbClient2.Checked = True
+                 main.rbRaw2.Checked = True
+                 main.rbTelnet2.Checked = True
+                 Assert.Equal(2, Messages.Count)
+                 Assert.Equal({False, True}, {main.pnRaw2.Visible, main.pnTelnet2.Visible})
              End Sub)
     End Sub
 

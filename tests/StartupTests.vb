@@ -72,7 +72,7 @@ Public Class StartupTests
                  run.SetValue("wizvsp", "reboot_sec.bat")
                  run.Close()
                  StartService()
-                 Dim start As New ProcessStartInfo("mono", "Uninstall.exe") With {.WorkingDirectory = Out, .UseShellExecute = False, .RedirectStandardOutput = True}
+                 Dim start As New ProcessStartInfo("mono", """" & IO.Path.Combine(Out, "Uninstall.exe") & """") With {.WorkingDirectory = IO.Path.GetTempPath(), .UseShellExecute = False, .RedirectStandardOutput = True}
                  start.EnvironmentVariables("PATH") = IO.Path.Combine(Out, "..", "stubs", "bin") & ":" & start.EnvironmentVariables("PATH")
                  Dim uninstall As Process = Process.Start(start)
                  Dim output As String = uninstall.StandardOutput.ReadToEnd()

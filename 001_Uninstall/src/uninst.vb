@@ -11,8 +11,8 @@ Module uninst
     Console.WriteLine()
     Dim batch As New System.Diagnostics.Process
     batch.StartInfo.WindowStyle = ProcessWindowStyle.Hidden
-    ' Resolved from the current working directory, not the executable's folder.
-    batch.StartInfo.FileName = CurDir() + "\uninst.bat"
+    ' Resolved from the executable's folder, whatever the current working directory.
+    batch.StartInfo.FileName = My.Application.Info.DirectoryPath + "\uninst.bat"
     batch.Start()
     batch.WaitForExit()
 

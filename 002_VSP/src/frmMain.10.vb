@@ -95,7 +95,9 @@ Partial Public Class frmMain
                 If tmpArr.Length > 1 Then
                     retCom.Name = tmpArr(1)
                 End If
-                retCom.isBaudEmulation = IIf(tmpArr(2) = "0", False, True)
+                If tmpArr.Length > 2 Then
+                    retCom.isBaudEmulation = IIf(tmpArr(2) = "0", False, True)
+                End If
             End If
         End If
         ' One remote per line. Every line, including empty ones, goes into RemoteList.
@@ -174,7 +176,9 @@ Partial Public Class frmMain
                 retCom.CryptDLL = tmpArr(0)
                 If tmpArr(1).Length > 0 Then
                     retCom.AuthDLL = Split(tmpArr(1), "^")(0)
-                    retCom.AuthPwd = Split(tmpArr(1), "^")(1)
+                    If InStr(tmpArr(1), "^") > 0 Then
+                        retCom.AuthPwd = Split(tmpArr(1), "^")(1)
+                    End If
                 Else
                     retCom.AuthDLL = ""
                     retCom.AuthPwd = ""
@@ -185,7 +189,7 @@ Partial Public Class frmMain
         End If
         ' Six positional fields in the order DSR0, CTS0, CD0, DSR1, CTS1, CD1.
         tmpArr = Split(signLines, ":")
-        If tmpArr.Length > 1 Then
+        If tmpArr.Length > 5 Then
             retCom.DSR0 = tmpArr(0)
             retCom.CTS0 = tmpArr(1)
             retCom.CD0 = tmpArr(2)
@@ -274,7 +278,9 @@ Partial Public Class frmMain
                 If tmpArr.Length > 1 Then
                     retCom.Name = tmpArr(1)
                 End If
-                retCom.isBaudEmulation = IIf(tmpArr(2) = "0", False, True)
+                If tmpArr.Length > 2 Then
+                    retCom.isBaudEmulation = IIf(tmpArr(2) = "0", False, True)
+                End If
             End If
         End If
         ' Layout is "remote host:remote port:local port".
@@ -284,18 +290,24 @@ Partial Public Class frmMain
             retCom.RemotePort = tmpArr(1)
             ' Nagle's algorithm applies only to TCP, so it is always left enabled here.
             retCom.DisableNagle = False
-            retCom.LocalPort = tmpArr(2)
+            If tmpArr.Length > 2 Then
+                retCom.LocalPort = tmpArr(2)
+            End If
         End If
         ' Layout is "protocol:pause:access right:pause type".
         tmpArr = Split(protocolSettings, ":")
         If tmpArr.Length > 1 Then
             retCom.Protocol = tmpArr(0)
             retCom.Pause = tmpArr(1)
-            retCom.AccessRight = tmpArr(2)
-            retCom.PauseType = tmpArr(3)
+            If tmpArr.Length > 2 Then
+                retCom.AccessRight = tmpArr(2)
+            End If
+            If tmpArr.Length > 3 Then
+                retCom.PauseType = tmpArr(3)
+            End If
         End If
         tmpArr = Split(signLines, ":")
-        If tmpArr.Length > 1 Then
+        If tmpArr.Length > 5 Then
             retCom.DSR0 = tmpArr(0)
             retCom.CTS0 = tmpArr(1)
             retCom.CD0 = tmpArr(2)
@@ -356,7 +368,7 @@ Partial Public Class frmMain
                         Else
                             rNode.Nodes.Add("Protocol: Unknown")
                         End If
-                        If netParts.Length > 1 Then
+                        If netParts.Length > 2 Then
                             rNode.Nodes.Add("Maximum client connections: " & netParts(2))
                         Else
                             rNode.Nodes.Add("Maximum client connections: 0")
@@ -397,7 +409,7 @@ Partial Public Class frmMain
                         If mPort < CType(netParts(1), UInt16) Then
                             mPort = CType(netParts(1), UInt16)
                         End If
-                        rNode.Nodes.Add("Listening port: " & netParts(2))
+                        rNode.Nodes.Add("Listening port: " & If(netParts.Length > 2, netParts(2), "Unknown"))
                     Else
                         rNode.Nodes.Add("Server address: Unknown")
                         rNode.Nodes.Add("Listening port: Unknown")
@@ -453,6 +465,7 @@ Partial Public Class frmMain
             rootNode.Nodes(0).Tag = comPort
             If comPort.Length = 0 Then
                 comPort = "0"
+                rootNode.Nodes(0).Tag = comPort
                 rootNode.Nodes(0).Text = "Local " & comPort & " [" & Replace(Com.portSettings, ":" & comPort, "", 1) & "]"
                 rootNode.Nodes(0).Nodes(0).Text = "Port status: Created"
             Else
@@ -467,7 +480,7 @@ Partial Public Class frmMain
                 Case "server"
                     Dim netParts() As String
                     netParts = Split(Com.netSettings, ":")
-                    If netParts.Length > 0 Then
+                    If netParts.Length > 1 Then
                         rootNode.Nodes(1).Text = "Local TCP Port: " & netParts(1)
                     End If
                     netParts = Split(Com.protocolSettings, ":")
@@ -478,8 +491,10 @@ Partial Public Class frmMain
                     End If
                     ' Shows "Disconnected" when the protocol's open field is "1", and "Listening"
                     ' otherwise.
-                    rootNode.Nodes(2).Text = "Net status: " & IIf(netParts(1) = "1", "Disconnected", "Listening")
                     If netParts.Length > 1 Then
+                        rootNode.Nodes(2).Text = "Net status: " & IIf(netParts(1) = "1", "Disconnected", "Listening")
+                    End If
+                    If netParts.Length > 2 Then
                         rootNode.Nodes(4).Text = "Maximum client connections: " & netParts(2)
                     Else
                         rootNode.Nodes(4).Text = "Maximum client connections: 0"
@@ -519,7 +534,7 @@ Partial Public Class frmMain
                     Else
                         rootNode.Nodes(1).Text = "Server address: Unknown"
                     End If
-                    rootNode.Nodes(2).Text = "Listening port: " & netParts(2)
+                    rootNode.Nodes(2).Text = "Listening port: " & If(netParts.Length > 2, netParts(2), "Unknown")
                     rootNode.Nodes(3).Text = "Net status: Connected"
                     netParts = Split(Com.protocolSettings, ":")
                     If netParts.Length > 1 Then

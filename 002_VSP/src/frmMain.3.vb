@@ -31,9 +31,9 @@ Partial Public Class frmMain
         Dim keys As String() = GetRegSubKeys()
 
         For i As Integer = 0 To keys.Length - 1
-            ' Only the key is upper-cased, so sCom must already be upper case to match. This is a
-            ' prefix test, so "COM1" also matches "COM10".
-            If keys(i).ToUpper.StartsWith(sCom) Then Return True
+            ' Both are upper-cased and the name must end at the space before the type, so "COM1"
+            ' matches "COM1 [Client]" but not "COM10 [Client]".
+            If keys(i).ToUpper.StartsWith(sCom.ToUpper & " ") Then Return True
         Next
 
         Return False

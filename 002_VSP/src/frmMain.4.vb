@@ -86,7 +86,7 @@ Partial Public Class frmMain
                         End If
                         'ComboIp(ComboEditIp).Itemsに追加
                         Me.Invoke(New delegateChangeDevList(AddressOf Me.changeCombo), _
-                                  New Object() {wf60array(count).ip + " (" + wf60array(count).name_MacAdrs + ")", _
+                                  New Object() {wf60array(count).ip + " (" + wf60array(count).name_MacAdrs + ")" + strWF60Label, _
                                                 wf60array(count).portNumber, _
                                                 wf60array(count).typeInfo})
                     Next
@@ -193,7 +193,7 @@ Partial Public Class frmMain
                         'ComboEditIp.Itemsに追加
                         Me.Invoke(New delegateChangeDevList(AddressOf Me.changeCombo), _
                                   New Object() {wf62array(count).ip + " (" + _
-                                                wf62array(count).name_MacAdrs + ")", _
+                                                wf62array(count).name_MacAdrs + ")" + strWF62Label, _
                                                 wf62array(count).portNumber, _
                                                 wf62array(count).typeInfo})
                     Next
@@ -216,7 +216,7 @@ Partial Public Class frmMain
                         'ComboEditIp.Itemsに追加
                         Me.Invoke(New delegateChangeDevList(AddressOf Me.changeCombo), _
                                   New Object() {wf60array(count).ip + " (" + _
-                                                wf60array(count).name_MacAdrs + ")", _
+                                                wf60array(count).name_MacAdrs + ")" + strWF60Label, _
                                                 wf60array(count).portNumber, _
                                                 wf60array(count).typeInfo})
                     Next

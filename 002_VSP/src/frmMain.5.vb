@@ -71,6 +71,7 @@ Partial Public Class frmMain
 
                     txtRemoteIP.Enabled = True
                     txtRemotePort.Enabled = True
+                    btnAdd.Visible = True
                     If chkVsp.Checked = True Then
                         chkConn.Text = "Connect to remote end only when local virtual port is open"
                     Else
@@ -325,8 +326,8 @@ Partial Public Class frmMain
         Dim obj As Button = CType(sender, Button)
         If obj.Name = "btnAdd" Then
             ' Ports must be between 1 and 65535. Port 0 is rejected along with anything above the
-            ' 16-bit range.
-            If CInt(txtRemotePort.Text) > 65535 Or CInt(txtRemotePort.Text) < 1 Then
+            ' 16-bit range and text that is not a number.
+            If Not IsNumeric(txtRemotePort.Text) OrElse CDbl(txtRemotePort.Text) > 65535 OrElse CDbl(txtRemotePort.Text) < 1 Then
                 MessageBox.Show(My.Resources.String6, My.Resources.String7, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
                 Dim remoteIp As String
@@ -414,7 +415,7 @@ Partial Public Class frmMain
                 End If
             End If
         ElseIf obj.Name = "btnAdd2" Then
-            If CInt(txtRemotePort2.Text) > 65535 Or CInt(txtRemotePort2.Text) < 1 Then
+            If Not IsNumeric(txtRemotePort2.Text) OrElse CDbl(txtRemotePort2.Text) > 65535 OrElse CDbl(txtRemotePort2.Text) < 1 Then
                 MessageBox.Show(My.Resources.String6, My.Resources.String7, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
                 Dim remoteIp As String
@@ -741,6 +742,9 @@ Partial Public Class frmMain
                             pnRaw2.Visible = False
                             pnTelnet2.Visible = True
                         End If
+                    Else
+                        pnRaw2.Visible = False
+                        pnTelnet2.Visible = True
                     End If
                 Else
                     pnRaw2.Visible = False

@@ -216,7 +216,9 @@ Partial Public Class frmMain
             End If
         Else
             If objTemp.Name = "chkProxy" Then
+                chkProxyRedirect.Enabled = False
             ElseIf objTemp.Name = "chkProxy2" Then
+                chkProxyRedirect2.Enabled = False
             End If
         End If
     End Sub
@@ -252,10 +254,12 @@ Partial Public Class frmMain
             If objTemp.Name = "cboProxyType" Then
                 chkEnProxyAu.Enabled = False
                 If rbClient.Checked = True Then
+                    chkProxyRedirect.Enabled = False
                 End If
             ElseIf objTemp.Name = "cboProxyType2" Then
                 chkEnProxyAu2.Enabled = False
                 If rbClient2.Checked = True Then
+                    chkProxyRedirect2.Enabled = False
                 End If
             End If
         End If

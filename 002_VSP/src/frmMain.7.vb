@@ -45,19 +45,19 @@ Partial Public Class frmMain
                 regMainKey = txtCreate.Text.Trim
                 bg_portnode = New TreeNode
                 If chkVsp.Checked = False Then
-                    ' Substring(0, 1) keeps only the first letter of the parity and flow text and
-                    ' throws on an empty selection.
-                    bg_portnode = bg_parent.Nodes.Add("Local " & cboCom.Text & " [Real: " & cboBaud.Text & "," & cboParity.Text.Substring(0, 1) & "," & cboDataBit.Text & "," & cboStopBit.Text & "," & cboFlow.Text.Substring(0, 1) & "]")
+                    ' Substring(0, 1) keeps only the first letter of the parity text and throws on
+                    ' an empty selection.
+                    bg_portnode = bg_parent.Nodes.Add("Local " & cboCom.Text & " [Real: " & cboBaud.Text & "," & cboParity.Text.Substring(0, 1) & "," & cboDataBit.Text & "," & cboStopBit.Text)
 
                     portSettings = "Real:" & cboCom.Text & ":" & cboBaud.Text & "," & cboParity.Text.Substring(0, 1) & "," & cboDataBit.Text & "," & cboStopBit.Text
                     ' Flow index 1 appends ",X" and index 2 appends ",P". Index 0 adds nothing to
                     ' portSettings, so a real port reads like "Real:COM3:9600,N,8,1:0".
                     If cboFlow.SelectedIndex > 0 Then
                         If cboFlow.SelectedIndex = 1 Then
-                            bg_portnode.Text += ",X"
+                            bg_portnode.Text += ",X]"
                             portSettings += ",X"
                         ElseIf cboFlow.SelectedIndex = 2 Then
-                            bg_portnode.Text += ",P"
+                            bg_portnode.Text += ",P]"
                             portSettings += ",P"
                         End If
                     Else
@@ -106,13 +106,13 @@ Partial Public Class frmMain
                 Else
                     bg_netsub = bg_parent.Nodes.Add("Connected to 0 from 1")
                     bg_netsub.Nodes.Add(txtRemoteIP.Text.Trim & ":" & txtRemotePort.Text & " - Disconnected")
-                    netSettings = txtRemoteIP.Text.Trim & ":" & txtRemotePort.Text & ":" & IIf(chkNagle.Checked = True, "0", "1") & ":" & IIf(chkKa.Checked = True, "1", "0") & ":" & numKa.Value * 1000 & ":" & numRep.Value * 1000 & IIf(chkNoAct.Checked = True, numNoAct.Value * 1000, ":0")
+                    netSettings = txtRemoteIP.Text.Trim & ":" & txtRemotePort.Text & ":" & IIf(chkNagle.Checked = True, "0", "1") & ":" & IIf(chkKa.Checked = True, "1", "0") & ":" & numKa.Value * 1000 & ":" & numRep.Value * 1000 & IIf(chkNoAct.Checked = True, ":" & numNoAct.Value * 1000, ":0")
 
-                    Dim udpLocal As String = lvIpList.Items.Item(0).SubItems(3).Text
+                    Dim udpLocal As String = ""
                     If udpLocal.Trim.Length > 0 Then
                     End If
 
-                    bgmacadrs += lvIpList.Items.Item(0).SubItems(0).Text & "," & lvIpList.Items.Item(0).SubItems(1).Text & "," & lvIpList.Items.Item(0).SubItems(2).Text & "," & lvIpList.Items.Item(0).SubItems(3).Text
+                    bgmacadrs += txtRemoteIP.Text.Trim + "," + txtRemotePort.Text.Trim + ", , "
                     bgmacadrs += vbCrLf
                 End If
 
@@ -126,7 +126,11 @@ Partial Public Class frmMain
 
 
                 bg_parent.Nodes.Add("Protocol: " & IIf(rbRaw.Checked = True, "RAW", "TELNET")) '---Choose protocol 
-                protocolSettings = "RAW:" & IIf(chkConn.Checked = True, "1", "0") & ":" & txtRecon.Text & ":" & cboRead.SelectedIndex.ToString & ":" & cboWrite.SelectedIndex.ToString
+                If rbRaw.Checked = True Then
+                    protocolSettings = "RAW:" & IIf(chkConn.Checked = True, "1", "0") & ":" & txtRecon.Text & ":" & cboRead.SelectedIndex.ToString & ":" & cboWrite.SelectedIndex.ToString
+                Else
+                    protocolSettings = "TELNET:" & IIf(chkConn.Checked = True, "1", "0") & ":" & txtRecon.Text & ":" & IIf(chkNotify.Checked = True, "1", "0") & ":" & IIf(chkSend.Checked = True, numSend.Value * 1000, "0") & ":" & cboDsr2.SelectedIndex.ToString & ":" & cboCts2.SelectedIndex.ToString & ":" & cboCd2.SelectedIndex.ToString
+                End If
                 If chkProxy.Checked = False Then
                     ' Proxy fields are type:address:port:redirect:user:1:password. Even with the
                     ' proxy off, the typed values are still sent under type NONE. A blank port

@@ -819,7 +819,7 @@ Partial Public Class frmMain
                                 Threading.Thread.Sleep(10)
 
                                 ' Replies not starting with "OK" are ignored for this tick.
-                                If ERR_.Substring(0, 2) = "OK" Then
+                                If ERR_.StartsWith("OK") Then
 
                                     Dim status As String = Split(ERR_, ":")(0)
                                     ' The client body is cut with Substring rather than Split
@@ -942,7 +942,7 @@ Partial Public Class frmMain
                                 ERR_ = SendCommand("STATE " & OK_ & " " & "[UDP]" & "!")
                                 Threading.Thread.Sleep(10)
 
-                                If ERR_.Substring(0, 2) = "OK" Then
+                                If ERR_.StartsWith("OK") Then
 
                                     Dim status As String = Split(ERR_, ":")(0)
                                     ' Fields are taken from the text between the first and second

@@ -334,7 +334,9 @@ Partial Public Class frmMain
             ' Callers receive Nothing when the config key is absent. The key is created here, so
             ' the next call returns an empty array instead.
             RegSubKeys = Nothing
-            Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE", True).CreateSubKey("ELTIMA Software\SEC\Config")
+            rKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE", True)
+            rKey.CreateSubKey("ELTIMA Software\SEC\Config").Close()
+            rKey.Close()
         End If
         Return RegSubKeys
     End Function
@@ -391,6 +393,7 @@ Partial Public Class frmMain
             retvCom.proxySettings = rKey.GetValue("ProxySettings")
             retvCom.securitySettings = rKey.GetValue("SecuritySettings")
             retvCom.signLines = rKey.GetValue("SignLines")
+            rKey.Close()
 
         End If
 
@@ -481,7 +484,7 @@ Partial Public Class frmMain
                 If ptrList.Length > 1 Then MyRecord.Name = ptrList(1)
                 ' The virtual form carries no line settings; its third field is the baud emulation
                 ' flag, with "0" meaning off.
-                MyRecord.isBaudEmulation = IIf(ptrList(2) = "0", False, True)
+                If ptrList.Length > 2 Then MyRecord.isBaudEmulation = IIf(ptrList(2) = "0", False, True)
             End If
         End If
 
@@ -522,13 +525,13 @@ Partial Public Class frmMain
         If securitySettings.Length > 0 Then
             ptrList = Split(securitySettings, ":")
 
-            ' The format is "crypt:auth^password"; a non-empty second field must contain "^" for
-            ' the password part to exist.
+            ' The format is "crypt:auth^password"; a second field without "^" leaves the password
+            ' empty.
             If ptrList.Length > 1 Then
                 MyRecord.CryptDLL = ptrList(0)
                 If ptrList(1).Length > 0 Then
                     MyRecord.AuthDLL = Split(ptrList(1), "^")(0)
-                    MyRecord.AuthPwd = Split(ptrList(1), "^")(1)
+                    If InStr(ptrList(1), "^") > 0 Then MyRecord.AuthPwd = Split(ptrList(1), "^")(1)
                 Else
                     MyRecord.AuthPwd = ""
                     MyRecord.AuthDLL = ""
@@ -541,7 +544,7 @@ Partial Public Class frmMain
         ptrList = Split(signLines, ":")
         ' When present, signLines holds six fields: the DSR0, CTS0, CD0 group followed by the
         ' DSR1, CTS1, CD1 group.
-        If ptrList.Length > 1 Then
+        If ptrList.Length > 5 Then
             MyRecord.DSR0 = ptrList(0)
             MyRecord.CTS0 = ptrList(1)
             MyRecord.CD0 = ptrList(2)
