@@ -35,11 +35,11 @@ Partial Public Class frmMain
         Dim returnValue As Integer
         ' This is the loop index; the device totals are the *Count variables.
         Dim count As Integer
-        Dim strETLabel, strWfLabel, strWfLabelSaved As String
+        Dim strETLabel, strWfLabel As String
         Dim strETLabelSaved As String
         Dim strWwaLabel, strWwaLabelSaved As String
-        Dim strWF60Label, strWF60LabelSaved As String
-        Dim strWF62Label, strWF62LabelSaved As String
+        Dim strWF60Label As String
+        Dim strWF62Label As String
         ' Create and edit branches run the same five searches in the same order but read different
         ' check boxes.
         If isCreate = True Then
@@ -53,7 +53,7 @@ Partial Public Class frmMain
                     ' not run anyway, since the range 0 To -1 is empty.
                     For count = 0 To wf62Count - 1
                         '(typeInfo & 0xf0)が0x40でWF62の場合ラベルに追加
-                        If (wf62array(count).typeInfo And &HF0) = &H40 Then
+                        If (wf62array(count).typeInfo And typeDevice_Mask) = typeWF62 Then
                             ' Only the upper nibble decides the label. For example, typeInfo &H41
                             ' And &HF0 = &H40 gives "  -- WF62", while &H31 gives no label.
                             strWfLabel = "  -- WF62"
@@ -78,7 +78,7 @@ Partial Public Class frmMain
                     ' or de-duplicated, so a device reported by two searches appears twice.
                     For count = 0 To wf60Count - 1
                         '(typeInfo & 0xf0)が0x30でWF60の場合のラベル
-                        If (wf60array(count).typeInfo And &HF0) = &H30 Then
+                        If (wf60array(count).typeInfo And typeDevice_Mask) = typeWF60 Then
                             ' Upper nibble &H30 marks WF60; for example &H3A And &HF0 = &H30.
                             strWF60Label = "  -- WF60"
                         Else
@@ -102,11 +102,11 @@ Partial Public Class frmMain
                     ' &HF0 = &H30 matches neither and gets no label.
                     For count = 0 To et60Count - 1
                         '(typeInfo & 0xf0)が0x20でET62、0x10でET60の場合ラベルに追加
-                        If (et60array(count).typeInfo And &HF0) = &H20 Then
+                        If (et60array(count).typeInfo And typeDevice_Mask) = typeET62 Then
                             ' Upper nibble exactly &H20 gives ET62, and exactly &H10 gives ET60;
                             ' any other nibble leaves the label empty.
                             strETLabel = "  -- ET62"
-                        ElseIf (et60array(count).typeInfo And &HF0) = &H10 Then
+                        ElseIf (et60array(count).typeInfo And typeDevice_Mask) = typeET60 Then
                             strETLabel = "  -- ET60"
                         Else
                             strETLabel = ""
@@ -127,9 +127,9 @@ Partial Public Class frmMain
                 If returnValue = 0 And et60Count <> 0 Then
                     For count = 0 To et60Count - 1
                         '(typeInfo & 0xf0)が0x20でET62、0x10でET60の場合ラベルに追加
-                        If (et60array(count).typeInfo And &HF0) = &H20 Then
+                        If (et60array(count).typeInfo And typeDevice_Mask) = typeET62 Then
                             strETLabel = "  -- ET62"
-                        ElseIf (et60array(count).typeInfo And &HF0) = &H10 Then
+                        ElseIf (et60array(count).typeInfo And typeDevice_Mask) = typeET60 Then
                             strETLabel = "  -- ET60"
                         Else
                             strETLabel = ""
@@ -152,9 +152,9 @@ Partial Public Class frmMain
                         ' WWA entries are labelled from the two low bits instead of the upper
                         ' nibble. For example, &H12 And &H3 = 2 gives "  [Wireless]", 1 gives "
                         ' [Wired]", and 0 or 3 give no label.
-                        If (wwaarray(count).typeInfo And &H3) = &H2 Then
+                        If (wwaarray(count).typeInfo And typeLAN_Mask) = typeMUSEN Then
                             strWwaLabel = "  [Wireless]"
-                        ElseIf (wwaarray(count).typeInfo And &H3) = &H1 Then
+                        ElseIf (wwaarray(count).typeInfo And typeLAN_Mask) = typeYUSEN Then
                             strWwaLabel = "  [Wired]"
                         Else
                             strWwaLabel = ""
@@ -168,9 +168,8 @@ Partial Public Class frmMain
                 End If
             End If
 
-            ' Nothing compared with an Integer is 0, so this test means the list is non-empty;
-            ' selecting index 0 on an empty list is never attempted.
-            If ComboIp.Items.Count <> Nothing Then
+            ' Selecting index 0 on an empty list is never attempted.
+            If ComboIp.Items.Count <> 0 Then
                 'ComboIp.SelectedIndexを0に
                 Me.Invoke(New delegateSelectComboIndex(AddressOf Me.selectComboIndex), _
                           True)
@@ -185,7 +184,7 @@ Partial Public Class frmMain
                     ' Same upper-nibble test as the create branch; &H4x marks WF62.
                     For count = 0 To wf62Count - 1
                         '(typeInfo And &HF0)が&H40でWF62の場合のラベル
-                        If (wf62array(count).typeInfo And &HF0) = &H40 Then
+                        If (wf62array(count).typeInfo And typeDevice_Mask) = typeWF62 Then
                             strWF62Label = "  -- WF62"
                         Else
                             strWF62Label = ""
@@ -208,7 +207,7 @@ Partial Public Class frmMain
                     ' Same upper-nibble test as the create branch; &H3x marks WF60.
                     For count = 0 To wf60Count - 1
                         '(typeInfo And &HF0)が&H30でWF60の場合のラベル
-                        If (wf60array(count).typeInfo And &HF0) = &H30 Then
+                        If (wf60array(count).typeInfo And typeDevice_Mask) = typeWF60 Then
                             strWF60Label = "  -- WF60"
                         Else
                             strWF60Label = ""
@@ -233,9 +232,9 @@ Partial Public Class frmMain
                     ' here, but no label in the create branch.
                     For count = 0 To et60Count - 1
                         'typeInfoの&H20ビットでET62、&H10ビットでET60の場合ラベルに追加
-                        If (et60array(count).typeInfo And &H20) <> 0 Then
+                        If (et60array(count).typeInfo And typeET62) <> 0 Then
                             strETLabelSaved = "  -- ET62"
-                        ElseIf (et60array(count).typeInfo And &H10) <> 0 Then
+                        ElseIf (et60array(count).typeInfo And typeET60) <> 0 Then
                             strETLabelSaved = "  -- ET60"
                         Else
                             strETLabelSaved = ""
@@ -259,9 +258,9 @@ Partial Public Class frmMain
                     ' by getET62.
                     For count = 0 To et60Count - 1
                         'typeInfoの&H20ビットでET62、&H10ビットでET60の場合ラベルに追加
-                        If (et60array(count).typeInfo And &H20) <> 0 Then
+                        If (et60array(count).typeInfo And typeET62) <> 0 Then
                             strETLabelSaved = "  -- ET62"
-                        ElseIf (et60array(count).typeInfo And &H10) <> 0 Then
+                        ElseIf (et60array(count).typeInfo And typeET60) <> 0 Then
                             strETLabelSaved = "  -- ET60"
                         Else
                             strETLabelSaved = ""
@@ -284,9 +283,9 @@ Partial Public Class frmMain
                     ' Same two-low-bit rule as the create branch: 2 gives wireless, 1 gives wired,
                     ' and 0 or 3 give no label.
                     For count = 0 To wwaCount - 1
-                        If (wwaarray(count).typeInfo And &H3) = &H2 Then
+                        If (wwaarray(count).typeInfo And typeLAN_Mask) = typeMUSEN Then
                             strWwaLabelSaved = "  [Wireless]"
-                        ElseIf (wwaarray(count).typeInfo And &H3) = &H1 Then
+                        ElseIf (wwaarray(count).typeInfo And typeLAN_Mask) = typeYUSEN Then
                             strWwaLabelSaved = "  [Wired]"
                         Else
                             strWwaLabelSaved = ""
@@ -303,7 +302,7 @@ Partial Public Class frmMain
 
             ' Same non-empty test as the create branch; False tells selectComboIndex this is the
             ' edit list.
-            If ComboEditIp.Items.Count <> Nothing Then
+            If ComboEditIp.Items.Count <> 0 Then
                 'ComboEditIp.SelectedIndexを0に
                 Me.Invoke(New delegateSelectComboIndex(AddressOf Me.selectComboIndex), _
                           False)
