@@ -96,11 +96,7 @@ Public Class clsCom
         End Set
     End Property
 
-    ''' <summary>
-    ''' Reads and writes _dataBits, the same value BaudRate's neighbours describe; the property name
-    ''' stands as written.
-    ''' </summary>
-    Public Property DateBits() As String
+    Public Property DataBits() As String
         Get
             Return _dataBits
         End Get

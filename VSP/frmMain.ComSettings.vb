@@ -66,7 +66,7 @@ Partial Public Class frmMain
                             End Select
                         End If
                         If tmpParams.Length > 2 Then
-                            retCom.DateBits = tmpParams(2)
+                            retCom.DataBits = tmpParams(2)
                         End If
                         If tmpParams.Length > 3 Then
                             retCom.StopBits = tmpParams(3)
@@ -251,7 +251,7 @@ Partial Public Class frmMain
                             End Select
                         End If
                         If tmpParams.Length > 2 Then
-                            retCom.DateBits = tmpParams(2)
+                            retCom.DataBits = tmpParams(2)
                         End If
                         If tmpParams.Length > 3 Then
                             retCom.StopBits = tmpParams(3)
@@ -332,17 +332,17 @@ Partial Public Class frmMain
             ' protocol, max clients and active connections. Client network nodes are the
             ' connection list and protocol. UDP network nodes are server address, listening port,
             ' net status and protocol.
-            Dim rNode As TreeNode = rootNode.Nodes.Add(com.regMainKey)
+            Dim portNode As TreeNode = rootNode.Nodes.Add(com.regMainKey)
             node = New TreeNode
             ' A port with an empty name is shown as "0" and always reported as created.
             If comPort.Length = 0 Then
                 comPort = "0"
-                node = rNode.Nodes.Add("Local " & comPort & " [" & Replace(com.portSettings, ":" & comPort, "", 1) & "]")
+                node = portNode.Nodes.Add("Local " & comPort & " [" & Replace(com.portSettings, ":" & comPort, "", 1) & "]")
                 node.Nodes.Add("Port status: Created")
             Else
                 ' Replace removes only the first ":name", e.g. "real:COM3:9600,N,8,1,N:0" shows as
                 ' "Local COM3 [real:9600,N,8,1,N:0]".
-                node = rNode.Nodes.Add("Local " & comPort & " [" & Replace(com.portSettings, ":" & comPort, "", 1) & "]")
+                node = portNode.Nodes.Add("Local " & comPort & " [" & Replace(com.portSettings, ":" & comPort, "", 1) & "]")
                 If isComIn(comPort, comsInSys) Then
                     node.Nodes.Add("Port status: Created")
                 Else
@@ -353,34 +353,34 @@ Partial Public Class frmMain
             node.Tag = comPort
             Select Case com.connType.ToLower()
                 Case "server"
-                    rNode.Tag = "Server"
+                    portNode.Tag = "Server"
                     netParts = Split(com.netSettings, ":")
                     If netParts.Length > 1 Then
-                        rNode.Nodes.Add("Local TCP Port: " & netParts(1))
+                        portNode.Nodes.Add("Local TCP Port: " & netParts(1))
                         ' CType to UInt16 throws on a non-numeric port or one outside 0–65535.
                         If mPort < CType(netParts(1), UInt16) Then
                             mPort = CType(netParts(1), UInt16)
                         End If
-                        rNode.Nodes.Add("Net status: Disconnected")
+                        portNode.Nodes.Add("Net status: Disconnected")
                         netParts = Split(com.protocolSettings, ":")
                         If netParts.Length > 1 Then
-                            rNode.Nodes.Add("Protocol: " & netParts(0))
+                            portNode.Nodes.Add("Protocol: " & netParts(0))
                         Else
-                            rNode.Nodes.Add("Protocol: Unknown")
+                            portNode.Nodes.Add("Protocol: Unknown")
                         End If
                         If netParts.Length > 2 Then
-                            rNode.Nodes.Add("Maximum client connections: " & netParts(2))
+                            portNode.Nodes.Add("Maximum client connections: " & netParts(2))
                         Else
-                            rNode.Nodes.Add("Maximum client connections: 0")
+                            portNode.Nodes.Add("Maximum client connections: 0")
                         End If
-                        rNode.Nodes.Add("Active connections: 0")
+                        portNode.Nodes.Add("Active connections: 0")
                     End If
                 Case "client"
-                    rNode.Tag = "Client"
+                    portNode.Tag = "Client"
                     netParts = Split(com.netSettings, vbCrLf)
                     ' The count N in "from N" includes every line, even ones that get no child
                     ' node below.
-                    node = rNode.Nodes.Add("Connected to 0 from " & netParts.Length)
+                    node = portNode.Nodes.Add("Connected to 0 from " & netParts.Length)
                     Dim i As Integer
                     Dim ipParts() As String
                     For i = 0 To netParts.Length - 1
@@ -397,29 +397,29 @@ Partial Public Class frmMain
                     Next
                     netParts = Split(com.protocolSettings, ":")
                     If netParts.Length > 1 Then
-                        rNode.Nodes.Add("Protocol: " & netParts(0))
+                        portNode.Nodes.Add("Protocol: " & netParts(0))
                     Else
-                        rNode.Nodes.Add("Protocol: Unknown")
+                        portNode.Nodes.Add("Protocol: Unknown")
                     End If
                 Case "udp"
-                    rNode.Tag = "UDP"
+                    portNode.Tag = "UDP"
                     netParts = Split(com.netSettings, ":")
                     If netParts.Length > 1 Then
-                        rNode.Nodes.Add("Server address: " & netParts(0) & ":" & netParts(1))
+                        portNode.Nodes.Add("Server address: " & netParts(0) & ":" & netParts(1))
                         If mPort < CType(netParts(1), UInt16) Then
                             mPort = CType(netParts(1), UInt16)
                         End If
-                        rNode.Nodes.Add("Listening port: " & If(netParts.Length > 2, netParts(2), "Unknown"))
+                        portNode.Nodes.Add("Listening port: " & If(netParts.Length > 2, netParts(2), "Unknown"))
                     Else
-                        rNode.Nodes.Add("Server address: Unknown")
-                        rNode.Nodes.Add("Listening port: Unknown")
+                        portNode.Nodes.Add("Server address: Unknown")
+                        portNode.Nodes.Add("Listening port: Unknown")
                     End If
-                    rNode.Nodes.Add("Net status: Connected")
+                    portNode.Nodes.Add("Net status: Connected")
                     netParts = Split(com.protocolSettings, ":")
                     If netParts.Length > 1 Then
-                        rNode.Nodes.Add("Protocol: " & netParts(0))
+                        portNode.Nodes.Add("Protocol: " & netParts(0))
                     Else
-                        rNode.Nodes.Add("Protocol: Unknown")
+                        portNode.Nodes.Add("Protocol: Unknown")
                     End If
             End Select
             ' Encryption shows as enabled when the DLL field is non-empty, and authorization when
@@ -427,22 +427,22 @@ Partial Public Class frmMain
             netParts = Split(com.securitySettings, ":")
             If netParts.Length > 1 Then
                 If netParts(0).Length > 0 Then
-                    rNode.Nodes.Add("Encryption: Enabled")
+                    portNode.Nodes.Add("Encryption: Enabled")
                 Else
-                    rNode.Nodes.Add("Encryption: Disabled")
+                    portNode.Nodes.Add("Encryption: Disabled")
                 End If
                 If netParts(1).Length > 0 Then
-                    rNode.Nodes.Add("Authorization: Enabled")
+                    portNode.Nodes.Add("Authorization: Enabled")
                 Else
-                    rNode.Nodes.Add("Authrization: Disabled")
+                    portNode.Nodes.Add("Authrization: Disabled")
                 End If
             Else
-                rNode.Nodes.Add("Encryption: Disabled")
-                rNode.Nodes.Add("Authorization: Disabled")
+                portNode.Nodes.Add("Encryption: Disabled")
+                portNode.Nodes.Add("Authorization: Disabled")
             End If
             ' Counters start at zero. ModifyTvNode does not touch them.
-            rNode.Nodes.Add("Sent: 0 Bytes")
-            rNode.Nodes.Add("Received: 0 Bytes")
+            portNode.Nodes.Add("Sent: 0 Bytes")
+            portNode.Nodes.Add("Received: 0 Bytes")
         Else
             ' Without a colon the port name cannot be read, so no subtree is added.
             MessageBox.Show(My.Resources.String29 & com.regMainKey & " error ocurrs.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)

@@ -15,7 +15,7 @@ Partial Public Class frmMain
 
         '--Post var
         Dim regMainKey As String = "", connType As String = "", netSettings As String = "", portSettings As String = "", protocolSettings As String = ""
-        Dim proxySettings As String = "", securitySettings As String = "", signLines As String = "", signLinesSplit As String = ""
+        Dim proxySettings As String = "", securitySettings As String = "", signLines As String = "", joinedNetSettings As String = ""
         Dim nodeText As String = ""
 
         Dim bg_parent As TreeNode, bg_portnode As TreeNode, bg_netsub As TreeNode, nodeResp As String
@@ -120,7 +120,7 @@ Partial Public Class frmMain
                 netSettings = netSettings.Trim
                 ' The command uses "#" between fields and "!" at the end, so client rows travel
                 ' joined by "|". The registry still gets the CRLF form in netSettings.
-                signLinesSplit = netSettings.Replace(vbCrLf, "|")
+                joinedNetSettings = netSettings.Replace(vbCrLf, "|")
 
                 bgmacadrs = bgmacadrs.Trim
 
@@ -166,7 +166,7 @@ Partial Public Class frmMain
                 If rbClient.Checked = True Then
                     ' The format is "ADD name#type#port#protocol#net#proxy#security#signals!" with
                     ' eight fields after the name. The order must match what the service parses.
-                    bgRegText = "ADD " & nodeText & "#" & connType & "#" & portSettings & "#" & protocolSettings & "#" & signLinesSplit & "#" & proxySettings & "#" & securitySettings & "#" & signLines & "!"
+                    bgRegText = "ADD " & nodeText & "#" & connType & "#" & portSettings & "#" & protocolSettings & "#" & joinedNetSettings & "#" & proxySettings & "#" & securitySettings & "#" & signLines & "!"
                 Else
                     bgRegText = "ADD " & nodeText & "#" & connType & "#" & portSettings & "#" & protocolSettings & "#" & netSettings & "#" & proxySettings & "#" & securitySettings & "#" & signLines & "!"
                 End If
@@ -292,7 +292,7 @@ Partial Public Class frmMain
 
                         netSettings = netSettings.Trim
                         bgmacadrs = bgmacadrs.Trim
-                        signLinesSplit = netSettings.Replace(vbCrLf, "|")
+                        joinedNetSettings = netSettings.Replace(vbCrLf, "|")
 
                         If rbRaw2.Checked = True Then
                             '---Choose protocol 
@@ -363,7 +363,7 @@ Partial Public Class frmMain
                     If rbClient2.Checked = True Then
                         ' MODIFY carries the old name first and then the new one, so the service
                         ' can find the entry it is renaming.
-                        bgRegUpdateText = "MODIFY " & updateNode & "#" & nodeText & "#" & connType & "#" & portSettings & "#" & protocolSettings & "#" & signLinesSplit & "#" & proxySettings & "#" & securitySettings & "#" & signLines & "!"
+                        bgRegUpdateText = "MODIFY " & updateNode & "#" & nodeText & "#" & connType & "#" & portSettings & "#" & protocolSettings & "#" & joinedNetSettings & "#" & proxySettings & "#" & securitySettings & "#" & signLines & "!"
                     Else
                         bgRegUpdateText = "MODIFY " & updateNode & "#" & nodeText & "#" & connType & "#" & portSettings & "#" & protocolSettings & "#" & netSettings & "#" & proxySettings & "#" & securitySettings & "#" & signLines & "!"
                     End If

@@ -50,8 +50,8 @@ Partial Public Class frmMain
 
             vCur = GetRegVal(curCom)
 
-            ' alslrCom keeps the loaded record, and the client branch reads macAdrs_s from it.
-            alslrCom = vCur
+            ' loadedCom keeps the loaded record, and the client branch reads macAdrs_s from it.
+            loadedCom = vCur
 
             ' The type comparison is case-insensitive. Any other connType leaves the setting
             ' fields as they were.
@@ -89,7 +89,7 @@ Partial Public Class frmMain
                         chkBaudEmulation2.Enabled = False
 
                         cboBaud2.SelectedItem = COM.BaudRate
-                        cboDataBit2.SelectedItem = COM.DateBits
+                        cboDataBit2.SelectedItem = COM.DataBits
                         cboFlow2.SelectedItem = COM.FlowControl
                         cboParity2.SelectedItem = COM.Parity
                         cboStopBit2.SelectedItem = COM.StopBits
@@ -160,7 +160,7 @@ Partial Public Class frmMain
 
                     chkKa2.Checked = COM.isKeepAlive
                     ' Both keep-alive intervals are stored in milliseconds and shown in seconds.
-                    numKa2.Value = COM.KaInerval / 1000
+                    numKa2.Value = COM.KaInterval / 1000
                     numRep2.Value = COM.KaReInterval / 1000
 
                     cboDsr02.SelectedIndex = COM.DSR0
@@ -243,7 +243,7 @@ Partial Public Class frmMain
 
 
                         cboBaud2.SelectedItem = COM.BaudRate
-                        cboDataBit2.SelectedItem = COM.DateBits
+                        cboDataBit2.SelectedItem = COM.DataBits
                         cboFlow2.SelectedItem = COM.FlowControl
                         cboParity2.SelectedItem = COM.Parity
                         cboStopBit2.SelectedItem = COM.StopBits
@@ -265,18 +265,18 @@ Partial Public Class frmMain
 
                     Dim arrSourceIpList() As String = {}
 
-                    Dim IP As Integer = 0
+                    Dim useMacList As Integer = 0
 
                     ' macAdrs_s holds one CRLF-separated line per remote entry, matched to
-                    ' RemoteList by index. IP = 0 marks that no such data exists.
-                    If (alslrCom.macAdrs_s Is Nothing OrElse alslrCom.macAdrs_s.Trim = "") Then
+                    ' RemoteList by index. useMacList = 0 marks that no such data exists.
+                    If (loadedCom.macAdrs_s Is Nothing OrElse loadedCom.macAdrs_s.Trim = "") Then
 
-                        IP = 0
+                        useMacList = 0
 
                     Else
 
-                        arrSourceIpList = Split(alslrCom.macAdrs_s, vbCrLf)
-                        IP = 1
+                        arrSourceIpList = Split(loadedCom.macAdrs_s, vbCrLf)
+                        useMacList = 1
 
                     End If
 
@@ -300,18 +300,18 @@ Partial Public Class frmMain
 
                                 lstItem.SubItems.Add(subItem)
 
-                                If arrSourceIpList Is Nothing Then IP = 0
+                                If arrSourceIpList Is Nothing Then useMacList = 0
 
-                                ' IP is never set back to 1 inside the loop. From the first entry
-                                ' without a matching source line onward, every row gets the "-"
-                                ' placeholder.
+                                ' useMacList is never set back to 1 inside the loop. From the first
+                                ' entry without a matching source line onward, every row gets the
+                                ' "-" placeholder.
                                 If Not (arrSourceIpList.Length > 0) Or arrSourceIpList.Length <= l Then
 
-                                    IP = 0
+                                    useMacList = 0
 
                                 End If
 
-                                If IP = 0 Then
+                                If useMacList = 0 Then
 
                                     lstItem.SubItems.Add("-")
                                     lstItem.SubItems.Add("")
@@ -531,7 +531,7 @@ Partial Public Class frmMain
                         chkVsp2.Checked = False
 
                         cboBaud2.SelectedItem = COM.BaudRate
-                        cboDataBit2.SelectedItem = COM.DateBits
+                        cboDataBit2.SelectedItem = COM.DataBits
                         cboFlow2.SelectedItem = COM.FlowControl
                         cboParity2.SelectedItem = COM.Parity
                         cboStopBit2.SelectedItem = COM.StopBits
@@ -648,8 +648,8 @@ Partial Public Class frmMain
             Dim COMi As Integer = 0
 
             Dim vspNode As New TreeNode
-            Dim OK_ As String = ""
-            Dim ERR_ As String = ""
+            Dim portName As String = ""
+            Dim reply As String = ""
 
             For COMi = 0 To COMc - 1
 
@@ -659,7 +659,7 @@ Partial Public Class frmMain
 
                     If vspNode.IsExpanded Then
 
-                        OK_ = vspNode.Nodes(0).Tag
+                        portName = vspNode.Nodes(0).Tag
 
                         Dim vspStatusNode As New TreeNode
 
@@ -671,21 +671,21 @@ Partial Public Class frmMain
                                 ' The reply is "status:fields" with '#'-separated fields: 0 open
                                 ' text, 1 bytes sent, 2 bytes received, 3 net state, 4 connection
                                 ' count, 5 '|'-separated peers.
-                                ERR_ = SendCommand("STATE " & OK_ & " " & "[Server]" & "!")
+                                reply = SendCommand("STATE " & portName & " " & "[Server]" & "!")
 
 
                                 Threading.Thread.Sleep(10)
 
-                                If ERR_.Length > 0 Then
+                                If reply.Length > 0 Then
 
                                     ' An error reply skips this port and leaves its nodes as they
                                     ' were.
-                                    If ERR_ = "ERROR!" Or ERR_ = "ERROR2!" Then Continue For
+                                    If reply = "ERROR!" Or reply = "ERROR2!" Then Continue For
 
-                                    Dim st As String = Split(ERR_, ":")(0)
-                                    Dim extStr As String = Split(ERR_, ":")(1)
+                                    Dim status As String = Split(reply, ":")(0)
+                                    Dim body As String = Split(reply, ":")(1)
 
-                                    Select Case st
+                                    Select Case status
 
                                         Case "OK 0"
 
@@ -707,14 +707,14 @@ Partial Public Class frmMain
 
                                     End Select
 
-                                    Dim OK_EX_T1() As String = Split(extStr, "#")
+                                    Dim fields() As String = Split(body, "#")
 
                                     ' A non-empty open text replaces the Created or Not created
                                     ' status set just above.
-                                    If (OK_EX_T1(0).Trim.Length > 0) Then
+                                    If (fields(0).Trim.Length > 0) Then
 
-                                        If vspStatusNode.Text <> "Port status: Opened - " & OK_EX_T1(0) Then
-                                            vspStatusNode.Text = "Port status: Opened - " & OK_EX_T1(0)
+                                        If vspStatusNode.Text <> "Port status: Opened - " & fields(0) Then
+                                            vspStatusNode.Text = "Port status: Opened - " & fields(0)
 
                                         End If
 
@@ -726,17 +726,17 @@ Partial Public Class frmMain
                                     Dim PktSentNode As TreeNode = vspNode.Nodes(8)
                                     Dim PktReceivedNode As TreeNode = vspNode.Nodes(9)
 
-                                    If PktSentNode.Text <> "Sent: " & OK_EX_T1(1) & " Bytes" Then PktSentNode.Text = "Sent: " & OK_EX_T1(1) & " Bytes"
-                                    If PktReceivedNode.Text <> "Received: " & OK_EX_T1(2) & " Bytes" Then PktReceivedNode.Text = "Received: " & OK_EX_T1(2) & " Bytes"
+                                    If PktSentNode.Text <> "Sent: " & fields(1) & " Bytes" Then PktSentNode.Text = "Sent: " & fields(1) & " Bytes"
+                                    If PktReceivedNode.Text <> "Received: " & fields(2) & " Bytes" Then PktReceivedNode.Text = "Received: " & fields(2) & " Bytes"
 
                                     ' State "0" reads Full when connections exist and Disconnected
                                     ' when there are none. "2" reads Listening, and any other
                                     ' state leaves the text unchanged.
-                                    Select Case OK_EX_T1(3)
+                                    Select Case fields(3)
 
                                         Case "0"
 
-                                            If CShort(OK_EX_T1(4)) > 0 Then
+                                            If CShort(fields(4)) > 0 Then
 
                                                 If socketStatusNode.Text <> "Net status: Full" Then socketStatusNode.Text = "Net status: Full"
 
@@ -755,9 +755,9 @@ Partial Public Class frmMain
                                     End Select
 
 
-                                    If ConnectionsNode.Text <> "Active connections: " & OK_EX_T1(4) Then ConnectionsNode.Text = "Active connections: " & OK_EX_T1(4)
+                                    If ConnectionsNode.Text <> "Active connections: " & fields(4) Then ConnectionsNode.Text = "Active connections: " & fields(4)
 
-                                    Dim connCount As Int16 = OK_EX_T1(4)
+                                    Dim connCount As Int16 = fields(4)
 
                                     If connCount > 0 Then
 
@@ -769,14 +769,14 @@ Partial Public Class frmMain
 
                                             For i1 As Int16 = 0 To connCount - ConnectionsNode.Nodes.Count - 1
 
-                                                ConnectionsNode.Nodes.Add(Split(OK_EX_T1(5), "|")(i1) & " - Connected")
+                                                ConnectionsNode.Nodes.Add(Split(fields(5), "|")(i1) & " - Connected")
 
                                             Next
 
                                             For i2 As Int16 = 0 To connCount - 1
 
-                                                If ConnectionsNode.Nodes(i2).Text <> Split(OK_EX_T1(5), "|")(i2) & " - Connected" Then
-                                                    ConnectionsNode.Nodes(i2).Text = Split(OK_EX_T1(5), "|")(i2) & " - Connected"
+                                                If ConnectionsNode.Nodes(i2).Text <> Split(fields(5), "|")(i2) & " - Connected" Then
+                                                    ConnectionsNode.Nodes(i2).Text = Split(fields(5), "|")(i2) & " - Connected"
                                                 End If
 
 
@@ -796,8 +796,8 @@ Partial Public Class frmMain
 
                                             For i2 As Int16 = 0 To connCount - 1
 
-                                                If ConnectionsNode.Nodes(i2).Text <> Split(OK_EX_T1(5), "|")(i2) & " - Connected" Then
-                                                    ConnectionsNode.Nodes(i2).Text = Split(OK_EX_T1(5), "|")(i2) & " - Connected"
+                                                If ConnectionsNode.Nodes(i2).Text <> Split(fields(5), "|")(i2) & " - Connected" Then
+                                                    ConnectionsNode.Nodes(i2).Text = Split(fields(5), "|")(i2) & " - Connected"
                                                 End If
 
 
@@ -814,20 +814,20 @@ Partial Public Class frmMain
                                 End If
 
                             Case "CLIENT"
-                                ERR_ = SendCommand("STATE " & OK_ & " " & "[Client]" & "!")
+                                reply = SendCommand("STATE " & portName & " " & "[Client]" & "!")
 
                                 Threading.Thread.Sleep(10)
 
                                 ' Replies not starting with "OK" are ignored for this tick.
-                                If ERR_.StartsWith("OK") Then
+                                If reply.StartsWith("OK") Then
 
-                                    Dim status As String = Split(ERR_, ":")(0)
+                                    Dim status As String = Split(reply, ":")(0)
                                     ' The client body is cut with Substring rather than Split
                                     ' because its socket entries contain colons themselves. It
                                     ' runs from just after the first colon and drops the last two
                                     ' characters of the reply. With the colon at index 4 and a
                                     ' 20-character reply, the body is characters 5 to 17.
-                                    Dim body As String = ERR_.Substring(ERR_.IndexOf(":") + 1, ERR_.Length - ERR_.IndexOf(":") - 1 - 1 - 1)
+                                    Dim body As String = reply.Substring(reply.IndexOf(":") + 1, reply.Length - reply.IndexOf(":") - 1 - 1 - 1)
 
                                     Dim st() As String = Split(body, "#")
 
@@ -939,15 +939,15 @@ Partial Public Class frmMain
 
 
                             Case "UDP"
-                                ERR_ = SendCommand("STATE " & OK_ & " " & "[UDP]" & "!")
+                                reply = SendCommand("STATE " & portName & " " & "[UDP]" & "!")
                                 Threading.Thread.Sleep(10)
 
-                                If ERR_.StartsWith("OK") Then
+                                If reply.StartsWith("OK") Then
 
-                                    Dim status As String = Split(ERR_, ":")(0)
+                                    Dim status As String = Split(reply, ":")(0)
                                     ' Fields are taken from the text between the first and second
                                     ' colon.
-                                    Dim body As String = Split(ERR_, ":")(1)
+                                    Dim body As String = Split(reply, ":")(1)
 
                                     Dim st() As String = Split(body, "#")
 

@@ -252,9 +252,9 @@ Partial Public Class frmMain
 
         For i As Integer = 0 To keys.Length - 1
             Dim c As New vCom
-            ' GetRegVal replaces the new vCom. After the loop, alslrCom holds the last port read.
+            ' GetRegVal replaces the new vCom. After the loop, loadedCom holds the last port read.
             c = GetRegVal(keys(i))
-            alslrCom = c
+            loadedCom = c
             c.regMainKey = keys(i)
             AddTvNode(rNode, c)
 

@@ -9,9 +9,8 @@ Partial Public Class frmMain
 #Region "Base Handler"
 
     Private Sub tbtnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbtnDelete.Click, cmDelete.Click
-        ' This local rNode hides the form-level root of the same name. Below, it ends up as the
-        ' level-1 port node whatever depth was selected.
-        Dim rNode As New TreeNode
+        ' Below, this ends up as the level-1 port node whatever depth was selected.
+        Dim portNode As New TreeNode
         If tv.SelectedNode Is Nothing Then
             Exit Sub
         End If
@@ -23,17 +22,17 @@ Partial Public Class frmMain
         ' whole port.
         Select Case level
             Case 1
-                rNode = tv.SelectedNode
+                portNode = tv.SelectedNode
             Case 2
-                rNode = tv.SelectedNode.Parent
+                portNode = tv.SelectedNode.Parent
             Case 3
-                rNode = tv.SelectedNode.Parent.Parent
+                portNode = tv.SelectedNode.Parent.Parent
         End Select
 
 
         ''checking if the vTTY port Opened or closed
-        If rNode.Nodes(0).Nodes(0).Text.IndexOf("Opened") >= 0 Then
-            MessageBox.Show(Me, rNode.Text & My.Resources.String20, _
+        If portNode.Nodes(0).Nodes(0).Text.IndexOf("Opened") >= 0 Then
+            MessageBox.Show(Me, portNode.Text & My.Resources.String20, _
                             My.Resources.String21, _
                             MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
@@ -42,15 +41,15 @@ Partial Public Class frmMain
         ' The port node's tag and its first child's tag together form "sTag [gTag]". That string
         ' is both the REMOVE argument and the registry key name, so both must keep this exact
         ' format.
-        Dim gTag As String = rNode.Tag
-        Dim sTag As String = rNode.Nodes(0).Tag
+        Dim gTag As String = portNode.Tag
+        Dim sTag As String = portNode.Nodes(0).Tag
 
         Dim ssTag As String = sTag & " [" & gTag & "]"
 
         ' The request ends with "!" and success is recognised only by the exact reply "OK!".
         Dim sReq As String = "REMOVE " & sTag & " [" & gTag & "]!"
 
-        Dim dgResult As DialogResult = MessageBox.Show(My.Resources.String22 & rNode.Text & My.Resources.String23, _
+        Dim dgResult As DialogResult = MessageBox.Show(My.Resources.String22 & portNode.Text & My.Resources.String23, _
                             Me.Text, _
                             MessageBoxButtons.YesNo, _
                             MessageBoxIcon.Information)
@@ -62,7 +61,7 @@ Partial Public Class frmMain
             If res = "OK!" Then
                 ' The node and its registry key are dropped only after the service confirms; on
                 ' any other reply both stay, so a retry still finds them.
-                rNode.Remove()
+                portNode.Remove()
                 RemoveRegMainKey(ssTag)
                 WriteLog("Remove " & ssTag & " successfully.")
             Else
@@ -238,11 +237,11 @@ Partial Public Class frmMain
             ' ownsHandle is False, so closing the FileStream leaves the handle open; it is
             ' released only by the CloseHandle call below.
             Dim phiSafeHandle As New Microsoft.Win32.SafeHandles.SafeFileHandle(New IntPtr(pipeHandle), False)
-            Dim str As New FileStream(phiSafeHandle, FileAccess.ReadWrite)
+            Dim pipeStream As New FileStream(phiSafeHandle, FileAccess.ReadWrite)
             'write to the pipe. 
-            str.Write(cBytesToSend, 0, cBytesToSend.Length)
+            pipeStream.Write(cBytesToSend, 0, cBytesToSend.Length)
             'Read from the pipe. 
-            str.Read(cBytesToRead, 0, cBytesToRead.Length)
+            pipeStream.Read(cBytesToRead, 0, cBytesToRead.Length)
             'Get the actual length 
             Dim t As Int16 = 0
             ' The reply is a NUL-terminated ASCII string taken from a single read of at most 512
@@ -258,7 +257,7 @@ Partial Public Class frmMain
             ReDim Preserve cBytesToRead(t - 1)
             requestResult = System.Text.Encoding.ASCII.GetString(cBytesToRead).Trim()
             'Close the FileStream 
-            str.Close()
+            pipeStream.Close()
             'CloseHandle takes the handle as an Int32 
             CloseHandle(CType(pipeHandle, Int32))
         Else
@@ -298,24 +297,24 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub RemoveRegMainKey(ByVal keyName As String)
-        Dim intFound As Boolean
+        Dim found As Boolean
         Dim rKey As RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE", True)
         Dim RegSubKeys As String()
 
         Dim rKey_child As RegistryKey = rKey.OpenSubKey("ELTIMA Software\SEC\Config", True)
         RegSubKeys = rKey_child.GetSubKeyNames
-        intFound = False
+        found = False
         Dim i As Int16
         ' The name is looked up first because DeleteSubKey throws when the key does not exist.
         For i = 0 To RegSubKeys.Length - 1
             If RegSubKeys(i).ToLower = keyName.ToLower Then
-                intFound = True
+                found = True
                 Exit For
             Else
-                intFound = False
+                found = False
             End If
         Next i
-        If intFound Then
+        If found Then
             rKey_child.DeleteSubKey(keyName)
         End If
         rKey_child.Close()
@@ -431,7 +430,7 @@ Partial Public Class frmMain
                 MyRecord.isKeepAlive = IIf(ptrList(3) = "1", True, False)
             End If
             If ptrList.Length > 4 Then
-                MyRecord.KaInerval = ptrList(4)
+                MyRecord.KaInterval = ptrList(4)
             End If
             If ptrList.Length > 5 Then
                 MyRecord.KaReInterval = ptrList(5)
@@ -465,7 +464,7 @@ Partial Public Class frmMain
                                 Case "S" : MyRecord.Parity = "Space"
                             End Select
                         End If
-                        If arrBaud.Length > 2 Then MyRecord.DateBits = arrBaud(2)
+                        If arrBaud.Length > 2 Then MyRecord.DataBits = arrBaud(2)
                         If arrBaud.Length > 3 Then MyRecord.StopBits = arrBaud(3)
                         If arrBaud.Length > 4 Then
                             Select Case arrBaud(4)

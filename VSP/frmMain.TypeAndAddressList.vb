@@ -538,16 +538,16 @@ Partial Public Class frmMain
         If obj.Name = "btnDelOne" Then
             If lvIpList.SelectedItems.Count > 0 Then
                 ' Only the first selected item is removed, even if several are selected.
-                Dim selectedIem = lvIpList.SelectedItems.Item(0)
-                lvIpList.Items.Remove(selectedIem)
+                Dim selectedItem = lvIpList.SelectedItems.Item(0)
+                lvIpList.Items.Remove(selectedItem)
                 ' Add is re-enabled whenever nothing is left selected, even if other entries
                 ' remain in the list.
                 If lvIpList.SelectedItems.Count < 1 Then btnAdd.Enabled = True
             End If
         ElseIf obj.Name = "btnDelOne2" Then
             If lvIpList2.SelectedItems.Count > 0 Then
-                Dim selectedIem = lvIpList2.SelectedItems.Item(0)
-                lvIpList2.Items.Remove(selectedIem)
+                Dim selectedItem = lvIpList2.SelectedItems.Item(0)
+                lvIpList2.Items.Remove(selectedItem)
                 If lvIpList2.SelectedItems.Count < 1 Then btnAdd2.Enabled = True
             End If
         End If

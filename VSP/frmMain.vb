@@ -131,7 +131,7 @@ Partial Public Class frmMain
     ''' </summary>
     Dim rNode As TreeNode
 
-    Private alslrCom As vCom
+    Private loadedCom As vCom
 
     Public Sub New()
         InitializeComponent()
