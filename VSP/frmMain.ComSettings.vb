@@ -25,14 +25,12 @@ Partial Public Class frmMain
         Dim proxySettings As String
         Dim securitySettings As String
         Dim signLines As String
-        Dim macAdrs As String
         netSettings = cPort.netSettings
         portSettings = cPort.portSettings
         protocolSettings = cPort.protocolSettings
         proxySettings = cPort.proxySettings
         securitySettings = cPort.securitySettings
         signLines = cPort.signLines
-        macAdrs = cPort.macAdrs_s
         Dim tmpArr() As String
         ' Layout is "real:name:baud,parity,data,stop,flow:emulation" or "virtual:name:emulation".
         ' Any other first field leaves isVirtual unset.
@@ -213,17 +211,11 @@ Partial Public Class frmMain
         Dim netSettings As String
         Dim portSettings As String
         Dim protocolSettings As String
-        Dim proxySettings As String
-        Dim securitySettings As String
         Dim signLines As String
-        Dim macAdrs As String
         netSettings = cPort.netSettings
         portSettings = cPort.portSettings
         protocolSettings = cPort.protocolSettings
-        proxySettings = cPort.proxySettings
-        securitySettings = cPort.securitySettings
         signLines = cPort.signLines
-        macAdrs = cPort.macAdrs_s
         tmpArr = Split(portSettings, ":")
         If tmpArr.Length > 1 Then
             If tmpArr(0).ToLower = "real" Then
@@ -333,7 +325,6 @@ Partial Public Class frmMain
             ' connection list and protocol. UDP network nodes are server address, listening port,
             ' net status and protocol.
             Dim portNode As TreeNode = rootNode.Nodes.Add(com.regMainKey)
-            node = New TreeNode
             ' A port with an empty name is shown as "0" and always reported as created.
             If comPort.Length = 0 Then
                 comPort = "0"

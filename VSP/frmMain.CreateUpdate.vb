@@ -43,7 +43,6 @@ Partial Public Class frmMain
                 ' visible.
                 bg_parent = rNode.Nodes.Add(txtCreate.Text.Trim)
                 regMainKey = txtCreate.Text.Trim
-                bg_portnode = New TreeNode
                 If chkVsp.Checked = False Then
                     ' Substring(0, 1) keeps only the first letter of the parity text and throws on
                     ' an empty selection.
@@ -81,7 +80,6 @@ Partial Public Class frmMain
                 bgmacadrs = ""
 
                 '--Validate session
-                bg_netsub = New TreeNode
                 ' Each list row becomes one line of seven colon-separated fields: address, port,
                 ' Nagle (inverted), keep-alive, keep-alive time, repeat time, no-activity time.
                 ' Times are seconds converted to milliseconds, so 5 becomes 5000.
@@ -107,10 +105,6 @@ Partial Public Class frmMain
                     bg_netsub = bg_parent.Nodes.Add("Connected to 0 from 1")
                     bg_netsub.Nodes.Add(txtRemoteIP.Text.Trim & ":" & txtRemotePort.Text & " - Disconnected")
                     netSettings = txtRemoteIP.Text.Trim & ":" & txtRemotePort.Text & ":" & IIf(chkNagle.Checked = True, "0", "1") & ":" & IIf(chkKa.Checked = True, "1", "0") & ":" & numKa.Value * 1000 & ":" & numRep.Value * 1000 & IIf(chkNoAct.Checked = True, ":" & numNoAct.Value * 1000, ":0")
-
-                    Dim udpLocal As String = ""
-                    If udpLocal.Trim.Length > 0 Then
-                    End If
 
                     bgmacadrs += txtRemoteIP.Text.Trim + "," + txtRemotePort.Text.Trim + ", , "
                     bgmacadrs += vbCrLf

@@ -46,9 +46,7 @@ Partial Public Class frmMain
 
         If curCom.Length > 0 Then
 
-            Dim vCur As vCom = New vCom
-
-            vCur = GetRegVal(curCom)
+            Dim vCur As vCom = GetRegVal(curCom)
 
             ' loadedCom keeps the loaded record, and the client branch reads macAdrs_s from it.
             loadedCom = vCur
@@ -62,9 +60,7 @@ Partial Public Class frmMain
                     rbServer2.Checked = True
                     txtUpdate.Text = curCom
 
-                    Dim COM As clsServerCom = New clsServerCom
-
-                    COM = GetServerCOM(vCur)
+                    Dim COM As clsServerCom = GetServerCOM(vCur)
 
                     cboCom2.SelectedItem = COM.Name
 
@@ -214,9 +210,7 @@ Partial Public Class frmMain
                     rbClient2.Checked = True
                     txtUpdate.Text = curCom
 
-                    Dim COM As clsClientCom = New clsClientCom
-
-                    COM = GetClientCOM(vCur)
+                    Dim COM As clsClientCom = GetClientCOM(vCur)
 
                     cboCom2.SelectedItem = COM.Name
 
@@ -509,9 +503,7 @@ Partial Public Class frmMain
                     rbUdp2.Checked = True
                     txtUpdate.Text = curCom
 
-                    Dim COM As clsUdpCom = New clsUdpCom
-
-                    COM = GetUdpCOM(vCur)
+                    Dim COM As clsUdpCom = GetUdpCOM(vCur)
 
                     cboCom2.SelectedItem = COM.Name
 
@@ -647,7 +639,7 @@ Partial Public Class frmMain
             Dim COMc As Int16 = rNode.Nodes.Count
             Dim COMi As Integer = 0
 
-            Dim vspNode As New TreeNode
+            Dim vspNode As TreeNode
             Dim portName As String = ""
             Dim reply As String = ""
 
@@ -661,9 +653,7 @@ Partial Public Class frmMain
 
                         portName = vspNode.Nodes(0).Tag
 
-                        Dim vspStatusNode As New TreeNode
-
-                        vspStatusNode = vspNode.Nodes(0).Nodes(0)
+                        Dim vspStatusNode As TreeNode = vspNode.Nodes(0).Nodes(0)
 
                         Select Case vspNode.Tag.ToString.ToUpper
 

@@ -251,9 +251,8 @@ Partial Public Class frmMain
         Dim keys As String() = GetRegSubKeys()
 
         For i As Integer = 0 To keys.Length - 1
-            Dim c As New vCom
-            ' GetRegVal replaces the new vCom. After the loop, loadedCom holds the last port read.
-            c = GetRegVal(keys(i))
+            ' After the loop, loadedCom holds the last port read.
+            Dim c As vCom = GetRegVal(keys(i))
             loadedCom = c
             c.regMainKey = keys(i)
             AddTvNode(rNode, c)

@@ -89,7 +89,7 @@ Partial Public Class frmMain
 
         Dim tempTagG, tempTagS, subTagSG, sReq, requestResult As String
         Dim i, len As Int16
-        Dim tempNode As New TreeNode
+        Dim tempNode As TreeNode
 
         ' The count is taken once before the loop, so the loop runs exactly once per original port
         ' even though nodes are removed along the way. The root here is the form-level rNode.
@@ -212,12 +212,10 @@ Partial Public Class frmMain
         Dim cBytesToSend() As Byte = System.Text.Encoding.ASCII.GetBytes(sCommand)
 
         Dim szPipeName As String = "\\.\pipe\SEC_PIPE"
-        Dim pipeHandle, intBytesWritten As Long
+        Dim pipeHandle As Long
         Dim cBytesToRead(511) As Byte
 
         pipeHandle = 0
-        intBytesWritten = 0
-        Dim err As Int32
         Dim myPs As SECURITY_ATTRIBUTES
 
         ' Creation disposition 3 is OPEN_EXISTING, so this only succeeds when the service already
@@ -228,9 +226,6 @@ Partial Public Class frmMain
             myPs, 3, _
             0, 0)
 
-        err = GetLastError()
-        If err > 0 Then
-        End If
         ' -1 is the invalid handle value, returned when the pipe cannot be opened. The caller then
         ' gets "ERROR2!", which every caller treats like any other reply that is not "OK!".
         If pipeHandle <> -1 Then
@@ -258,8 +253,7 @@ Partial Public Class frmMain
             requestResult = System.Text.Encoding.ASCII.GetString(cBytesToRead).Trim()
             'Close the FileStream 
             pipeStream.Close()
-            'CloseHandle takes the handle as an Int32 
-            CloseHandle(CType(pipeHandle, Int32))
+            CloseHandle(pipeHandle)
         Else
             requestResult = "ERROR2!"
         End If
@@ -411,10 +405,8 @@ Partial Public Class frmMain
         Dim netSettings As String = cPort.netSettings
         Dim portSettings As String = cPort.portSettings
         Dim protocolSettings As String = cPort.protocolSettings
-        Dim proxySettings As String = cPort.proxySettings
         Dim securitySettings As String = cPort.securitySettings
         Dim signLines As String = cPort.signLines
-        Dim macName_s As String = cPort.macAdrs_s
 
         ''NetSettings:RemoteHost:TCPPort:DisableNagle:KeepAlive:Interval1:Interval2:NoActivityInterval
         ptrList = Split(netSettings, ":")
