@@ -2,8 +2,8 @@ Imports Microsoft.Win32
 Imports R = VSP.My.Resources.Resources
 
 ''' <summary>
-''' V7 create, V8 select, V9 update, V10 delete, V11 delete all and V12 live state, through the
-''' SEC service stand-in, and the settings and tree layout that these jobs share.
+''' Create, select, update, delete, delete all and live state, through the SEC service stand-in,
+''' and the settings and tree layout that these jobs share.
 ''' </summary>
 Public Class ConnectionTests
 

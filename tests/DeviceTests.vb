@@ -2,7 +2,7 @@ Imports System.IO
 Imports R = VSP.My.Resources.Resources
 
 ''' <summary>
-''' V3 device search, V4 model boxes, V5 address list and V6 saved lists.
+''' Device search, model boxes, address list and saved lists.
 ''' </summary>
 Public Class DeviceTests
 

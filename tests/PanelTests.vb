@@ -2,7 +2,7 @@ Imports System.ComponentModel
 Imports R = VSP.My.Resources.Resources
 
 ''' <summary>
-''' V13 toolbar and context menu, V14 option panels.
+''' Toolbar and context menu, option panels.
 ''' </summary>
 Public Class PanelTests
 

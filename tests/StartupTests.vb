@@ -2,7 +2,7 @@ Imports Microsoft.Win32
 Imports R = VSP.My.Resources.Resources
 
 ''' <summary>
-''' V1 start-up, V2 serial gate and U1 uninstall.
+''' Start-up, serial gate and uninstall.
 ''' </summary>
 Public Class StartupTests
 
