@@ -314,26 +314,26 @@ Partial Public Class frmMain
 
                                     Dim Ips As String() = Split(arrSourceIpList(l), ",")
 
-                                    Dim v1 As String = ""
+                                    Dim macColumn As String = ""
 
-                                    Dim v2 As String = ""
+                                    Dim nameColumn As String = ""
 
                                     ' With fewer than three comma fields, both columns stay blank;
                                     ' "a,b,c,d" shows "c" and "d".
                                     If Ips.Length >= 3 Then
 
-                                        v1 = Ips(2)
+                                        macColumn = Ips(2)
 
                                         If Ips.Length >= 4 Then
 
-                                            v2 = Ips(3)
+                                            nameColumn = Ips(3)
 
                                         End If
 
                                     End If
 
-                                    lstItem.SubItems.Add(v1)
-                                    lstItem.SubItems.Add(v2)
+                                    lstItem.SubItems.Add(macColumn)
+                                    lstItem.SubItems.Add(nameColumn)
 
                                 End If
 

@@ -38,16 +38,16 @@ Partial Public Class frmMain
             Exit Sub
         End If
 
-        ' The port node's tag and its first child's tag together form "sTag [gTag]". That string
-        ' is both the REMOVE argument and the registry key name, so both must keep this exact
-        ' format.
-        Dim gTag As String = portNode.Tag
-        Dim sTag As String = portNode.Nodes(0).Tag
+        ' The port node's tag and its first child's tag together form "portTag [typeTag]". That
+        ' string is both the REMOVE argument and the registry key name, so both must keep this
+        ' exact format.
+        Dim typeTag As String = portNode.Tag
+        Dim portTag As String = portNode.Nodes(0).Tag
 
-        Dim ssTag As String = sTag & " [" & gTag & "]"
+        Dim keyName As String = portTag & " [" & typeTag & "]"
 
         ' The request ends with "!" and success is recognised only by the exact reply "OK!".
-        Dim sReq As String = "REMOVE " & sTag & " [" & gTag & "]!"
+        Dim sReq As String = "REMOVE " & portTag & " [" & typeTag & "]!"
 
         Dim dgResult As DialogResult = MessageBox.Show(My.Resources.String22 & portNode.Text & My.Resources.String23, _
                             Me.Text, _
@@ -62,11 +62,11 @@ Partial Public Class frmMain
                 ' The node and its registry key are dropped only after the service confirms; on
                 ' any other reply both stay, so a retry still finds them.
                 portNode.Remove()
-                RemoveRegMainKey(ssTag)
-                WriteLog("Remove " & ssTag & " successfully.")
+                RemoveRegMainKey(keyName)
+                WriteLog("Remove " & keyName & " successfully.")
             Else
-                WriteLog("Remove " & ssTag & " error occcurs. Please try it again.")
-                MessageBox.Show(My.Resources.String24 & ssTag & My.Resources.String25, _
+                WriteLog("Remove " & keyName & " error occcurs. Please try it again.")
+                MessageBox.Show(My.Resources.String24 & keyName & My.Resources.String25, _
                                 Me.Text, _
                                 MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
@@ -87,7 +87,7 @@ Partial Public Class frmMain
             Exit Sub
         End If
 
-        Dim tempTagG, tempTagS, subTagSG, sReq, requestResult As String
+        Dim typeTag, portTag, keyName, sReq, requestResult As String
         Dim i, len As Int16
         Dim tempNode As TreeNode
 
@@ -95,9 +95,9 @@ Partial Public Class frmMain
         ' even though nodes are removed along the way. The root here is the form-level rNode.
         len = rNode.Nodes.Count
 
-        tempTagG = ""
-        tempTagS = ""
-        subTagSG = ""
+        typeTag = ""
+        portTag = ""
+        keyName = ""
         sReq = ""
 
         ' pos is the index of the next node still to try. It only advances when a node stays in
@@ -117,19 +117,19 @@ Partial Public Class frmMain
                 Continue For
             End If
 
-            tempTagG = tempNode.Tag
-            tempTagS = tempNode.Nodes(0).Tag
-            subTagSG = tempTagS & " [" & tempTagG & "]"
-            sReq = "REMOVE " & tempTagS & " [" & tempTagG & "]!"
+            typeTag = tempNode.Tag
+            portTag = tempNode.Nodes(0).Tag
+            keyName = portTag & " [" & typeTag & "]"
+            sReq = "REMOVE " & portTag & " [" & typeTag & "]!"
             requestResult = SendCommand(sReq)
             If requestResult = "OK!" Then
                 rNode.Nodes.Remove(tempNode)
-                RemoveRegMainKey(subTagSG)
-                WriteLog("Remove " & subTagSG & " successfully.")
+                RemoveRegMainKey(keyName)
+                WriteLog("Remove " & keyName & " successfully.")
             Else
                 pos = pos + 1
-                WriteLog("Remove " & subTagSG & " error occcurs. Please try it again.")
-                MessageBox.Show(Me, My.Resources.String24 & subTagSG & My.Resources.String25, _
+                WriteLog("Remove " & keyName & " error occcurs. Please try it again.")
+                MessageBox.Show(Me, My.Resources.String24 & keyName & My.Resources.String25, _
                             Me.Text, _
                             MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If

@@ -331,19 +331,19 @@ Partial Public Class frmMain
                 MessageBox.Show(My.Resources.String6, My.Resources.String7, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
                 Dim remoteIp As String
-                Dim lsF As ListViewItem
+                Dim addressItem As ListViewItem
                 If createIpRadioAuto.Checked Then
                     Dim len As Integer = ComboIp.Text.IndexOf(" (")
                     remoteIp = ComboIp.Text.Substring(0, len)
-                    lsF = New ListViewItem(remoteIp)
+                    addressItem = New ListViewItem(remoteIp)
                 Else
                     remoteIp = txtRemoteIP.Text.Trim()
-                    lsF = New ListViewItem(txtRemoteIP.Text.Trim())
+                    addressItem = New ListViewItem(txtRemoteIP.Text.Trim())
                 End If
 
-                Dim sF As New ListViewItem.ListViewSubItem
-                sF.Text = txtRemotePort.Text
-                lsF.SubItems.Add(sF)
+                Dim portSubItem As New ListViewItem.ListViewSubItem
+                portSubItem.Text = txtRemotePort.Text
+                addressItem.SubItems.Add(portSubItem)
 
                 If createIpRadioAuto.Checked Then
                     ' The first "(" and ")" in the text bound the MAC, so the address part must
@@ -351,7 +351,7 @@ Partial Public Class frmMain
                     Dim length1 As Integer = ComboIp.Text.IndexOf("(") + 1
                     Dim length2 As Integer = ComboIp.Text.IndexOf(")")
                     Dim macAdrs = ComboIp.Text.Substring(length1, length2 - length1)
-                    lsF.SubItems.Add(macAdrs)
+                    addressItem.SubItems.Add(macAdrs)
 
                     length1 = ComboIp.Text.IndexOf("[") + 1
                     length2 = ComboIp.Text.IndexOf("]")
@@ -375,7 +375,7 @@ Partial Public Class frmMain
                         name2 = ""
                     End If
                     Dim devName As String = name1.Trim + name2.Trim
-                    lsF.SubItems.Add(devName)
+                    addressItem.SubItems.Add(devName)
                 Else
 
                     Dim device As New DeviceInfo("000.000.000.000", "00:00:00:00:00:00", 0, 0, 0)
@@ -385,11 +385,11 @@ Partial Public Class frmMain
                     ' so every entry has four columns.
                     Dim ret As Integer = Ping_and_GetMacAdrs(device)
                     If ret > 0 Then
-                        lsF.SubItems.Add(device.name_MacAdrs)
+                        addressItem.SubItems.Add(device.name_MacAdrs)
                     Else
-                        lsF.SubItems.Add("-")
+                        addressItem.SubItems.Add("-")
                     End If
-                    lsF.SubItems.Add("")
+                    addressItem.SubItems.Add("")
                 End If
 
                 ' The duplicate check runs after the item is built, so a manual entry is pinged
@@ -398,15 +398,15 @@ Partial Public Class frmMain
                 ' allowed.
                 Dim ind As Integer
                 For ind = 0 To lvIpList.Items.Count - 1
-                    If lvIpList.Items(ind).Text = lsF.Text And lvIpList.Items(ind).SubItems.Item(1).Text = sF.Text Then
+                    If lvIpList.Items(ind).Text = addressItem.Text And lvIpList.Items(ind).SubItems.Item(1).Text = portSubItem.Text Then
                         MessageBox.Show(My.Resources.String8, My.Resources.String7, MessageBoxButtons.OK, MessageBoxIcon.Information)
                         Exit Sub
                     End If
                 Next
-                lvIpList.Items.Add(lsF)
+                lvIpList.Items.Add(addressItem)
                 ' Selecting the new item raises the list's SelectedIndexChanged handler, which
                 ' sets the Create and Add buttons again.
-                lsF.Selected = True
+                addressItem.Selected = True
                 btnCreate.Enabled = True
                 ' Unless the WWA box is checked, Add is disabled after one entry, so the list
                 ' holds a single address.
@@ -419,25 +419,25 @@ Partial Public Class frmMain
                 MessageBox.Show(My.Resources.String6, My.Resources.String7, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
                 Dim remoteIp As String
-                Dim lsF As ListViewItem
+                Dim addressItem As ListViewItem
                 If editIpRadioAuto.Checked Then
                     Dim len As Integer = ComboEditIp.Text.IndexOf(" (")
                     remoteIp = ComboEditIp.Text.Substring(0, len)
-                    lsF = New ListViewItem(remoteIp)
+                    addressItem = New ListViewItem(remoteIp)
                 Else
                     remoteIp = txtRemoteIp2.Text.Trim()
-                    lsF = New ListViewItem(txtRemoteIp2.Text.Trim())
+                    addressItem = New ListViewItem(txtRemoteIp2.Text.Trim())
                 End If
 
-                Dim sF As New ListViewItem.ListViewSubItem
-                sF.Text = txtRemotePort2.Text
-                lsF.SubItems.Add(sF)
+                Dim portSubItem As New ListViewItem.ListViewSubItem
+                portSubItem.Text = txtRemotePort2.Text
+                addressItem.SubItems.Add(portSubItem)
 
                 If editIpRadioAuto.Checked Then
                     Dim length1 As Integer = ComboEditIp.Text.IndexOf("(") + 1
                     Dim length2 As Integer = ComboEditIp.Text.IndexOf(")")
                     Dim macAdrs = ComboEditIp.Text.Substring(length1, length2 - length1)
-                    lsF.SubItems.Add(macAdrs)
+                    addressItem.SubItems.Add(macAdrs)
 
                     length1 = ComboEditIp.Text.IndexOf("[") + 1
                     length2 = ComboEditIp.Text.IndexOf("]")
@@ -457,17 +457,17 @@ Partial Public Class frmMain
                         name2 = ""
                     End If
                     Dim devName As String = name1.Trim + name2.Trim
-                    lsF.SubItems.Add(devName)
+                    addressItem.SubItems.Add(devName)
                 Else
                     Dim device As New DeviceInfo("000.000.000.000", "00:00:00:00:00:00", 0, 0, 0)
                     device.ip = remoteIp
                     Dim ret As Integer = Ping_and_GetMacAdrs(device)
                     If ret > 0 Then
-                        lsF.SubItems.Add(device.name_MacAdrs)
-                        lsF.SubItems.Add("")
+                        addressItem.SubItems.Add(device.name_MacAdrs)
+                        addressItem.SubItems.Add("")
                     Else
-                        lsF.SubItems.Add("-")
-                        lsF.SubItems.Add("")
+                        addressItem.SubItems.Add("-")
+                        addressItem.SubItems.Add("")
                     End If
 
 
@@ -475,13 +475,13 @@ Partial Public Class frmMain
 
                 Dim ind As Integer
                 For ind = 0 To lvIpList2.Items.Count - 1
-                    If lvIpList2.Items(ind).Text = lsF.Text And lvIpList2.Items(ind).SubItems.Item(1).Text = sF.Text Then
+                    If lvIpList2.Items(ind).Text = addressItem.Text And lvIpList2.Items(ind).SubItems.Item(1).Text = portSubItem.Text Then
                         MessageBox.Show(My.Resources.String8, My.Resources.String7, MessageBoxButtons.OK, MessageBoxIcon.Information)
                         Exit Sub
                     End If
                 Next
-                lvIpList2.Items.Add(lsF)
-                lsF.Selected = True
+                lvIpList2.Items.Add(addressItem)
+                addressItem.Selected = True
                 btnUpdate.Enabled = True
                 If Not CheckBoxEditWWA.Checked Then
                     btnAdd2.Enabled = False
